@@ -5,6 +5,7 @@ Partial Public Class formReadings
     Inherits System.Windows.Forms.Form
 
     Public strProductName As String
+    Public strCompanyName As String
     Public Const strInternetAddress As String = "https://www.scripture-reader.example/"
     Public Const strModuleName As String = "Daily Readings"
 

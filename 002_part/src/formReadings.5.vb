@@ -7,6 +7,8 @@ Partial Public Class formReadings
 
     'Modularized routines are placed here
     Public strFooter As String
+    Public strHeader As String
+    Public strTitle As String
 
     Dim strBibleID As String
     Dim strBibleCode As String

@@ -1,6 +1,9 @@
 Partial Public Class formReadings
     Inherits System.Windows.Forms.Form
 
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
     Friend WithEvents MenuItemBible8 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemBible9M As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItemBible9 As System.Windows.Forms.MenuItem

@@ -1,4 +1,4 @@
-Public Class formThemeDialog
+Partial Public Class formThemeDialog
     Inherits System.Windows.Forms.Form
 
 #Region " Windows Form Designer generated code "

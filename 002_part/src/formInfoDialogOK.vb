@@ -1,0 +1,8 @@
+Public Class formInfoDialogOK
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+End Class

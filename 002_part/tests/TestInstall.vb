@@ -1,0 +1,134 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Test helpers: a fresh copy of the built install folder for each test, with formReadings'
+''' paths pointed at it, and an answerer for the message boxes and dialogs a tested path shows.
+''' </summary>
+Public Module TestInstall
+
+    ''' <summary>The install folder that the test build copies from hbproj.exe's output.</summary>
+    Public ReadOnly BuiltInstall As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "install")
+
+    ''' <summary>
+    ''' Copies the built install folder to a new temporary folder and points every path of
+    ''' formReadings at it, the per-user settings folder included, as Application.StartupPath
+    ''' would for a program installed there. Returns the folder, ending in a separator.
+    ''' </summary>
+    Public Function NewInstall() As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "hbp-test-" & Guid.NewGuid().ToString("N")) & "/"
+        For Each strFile As String In Directory.GetFiles(BuiltInstall, "*", SearchOption.AllDirectories)
+            Dim strTarget As String = strDir & strFile.Substring(BuiltInstall.Length + 1)
+            Directory.CreateDirectory(Path.GetDirectoryName(strTarget))
+            File.Copy(strFile, strTarget)
+        Next
+        formReadings.strInstallPath = strDir
+        formReadings.strHBPPath = strDir
+        formReadings.strGraphicsPath = strDir & "graphics\"
+        formReadings.strBibleDataPath = strDir & "data\"
+        formReadings.strBackgroundPath = strDir & "background\"
+        formReadings.strDRPath = strDir
+        formReadings.strSettingsPath = strDir
+        formReadings.strSettingsUserPath = strDir & "user\"
+        formReadings.strHBPApplicationPathFilename = strDir & "hbproj.exe"
+        formReadings.strProjDataPathFilename = strDir & "projdata.dat"
+        formReadings.strSettingsPathFilename = strDir & "settings.dat"
+        formReadings.strHelpRdgsPathFilename = strDir & "helprdgs.chm"
+        formReadings.strHelpProjPathFilename = strDir & "helpproj.chm"
+        formReadings.strPSupportPathFilename = strDir & "psupport.chm"
+        formReadings.strSettingsUserPathFilename = strDir & "user\settings.duo"
+        formReadings.strHBPIconPathFilename = strDir & "graphics\hbproj.ico"
+        formReadings.strReadingIconPathFilename = strDir & "graphics\reading.ico"
+        formReadings.strEULAPathFilename = strDir & "EULA_HBP.chm"
+        formReadings.FirstLoad = True
+        formReadings.ValidSettingsUserFile = True
+        Return strDir
+    End Function
+
+    ''' <summary>
+    ''' Builds formReadings on a new install folder and shows it, as the program's start does.
+    ''' </summary>
+    Public Function StartReadings(Optional ByVal answerer As DialogAnswerer = Nothing) As formReadings
+        NewInstall()
+        Return ShowReadings(answerer)
+    End Function
+
+    ''' <summary>
+    ''' Builds and shows formReadings on the current install folder; answerer, which is then
+    ''' disposed, answers the dialogs of the start.
+    ''' </summary>
+    Public Function ShowReadings(Optional ByVal answerer As DialogAnswerer = Nothing) As formReadings
+        If answerer Is Nothing Then answerer = New DialogAnswerer()
+        Try
+            Dim form As New formReadings()
+            form.Show()
+            Application.DoEvents()
+            Return form
+        Finally
+            answerer.Dispose()
+        End Try
+    End Function
+
+    ''' <summary>Leaves the program as its Exit does and disposes the form.</summary>
+    Public Sub ExitReadings(ByVal form As formReadings)
+        Using New DialogAnswerer(Function(f) DialogResult.Yes)
+            form.MenuItemExit.PerformClick()
+        End Using
+        form.Dispose()
+    End Sub
+
+    ''' <summary>Reads a private field of formReadings, for what no control shows.</summary>
+    Public Function Field(ByVal form As formReadings, ByVal name As String) As Object
+        Return GetType(formReadings).GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static).GetValue(form)
+    End Function
+
+End Module
+
+''' <summary>
+''' While it lives, answers every modal dialog that opens on this thread: the answer function may
+''' fill the dialog in, and its result closes it. Each dialog seen is kept as "caption: text".
+''' Without an answer function, message boxes get OK and other dialogs Cancel.
+''' </summary>
+Public Class DialogAnswerer
+    Implements IDisposable
+
+    Public ReadOnly Seen As New List(Of String)
+    Private ReadOnly answer As Func(Of Form, DialogResult)
+    Private WithEvents timerAnswer As New Timer()
+
+    Public Sub New(Optional ByVal answer As Func(Of Form, DialogResult) = Nothing)
+        Me.answer = answer
+        timerAnswer.Interval = 50
+        timerAnswer.Start()
+    End Sub
+
+    ''' <summary>The text of a message box, or "" for another dialog.</summary>
+    Public Shared Function MessageText(ByVal form As Form) As String
+        Dim fieldText As FieldInfo = form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If fieldText Is Nothing Then Return ""
+        Return CStr(fieldText.GetValue(form))
+    End Function
+
+    Public Function SeenText() As String
+        Return String.Join(vbLf, Seen)
+    End Function
+
+    Private Sub timerAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timerAnswer.Tick
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If form.Modal AndAlso form.Visible AndAlso form.Tag IsNot Me Then
+                form.Tag = Me
+                Seen.Add(form.Text & ": " & MessageText(form))
+                Dim result As DialogResult = If(MessageText(form).Length > 0 OrElse form.GetType().Name = "MessageBoxForm", DialogResult.OK, DialogResult.Cancel)
+                If answer IsNot Nothing Then result = answer(form)
+                form.DialogResult = result
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timerAnswer.Stop()
+        timerAnswer.Dispose()
+    End Sub
+
+End Class
