@@ -78,6 +78,12 @@ Public Module TestInstall
         form.Dispose()
     End Sub
 
+    ''' <summary>Clicks a toolbar button as a user does: its toolbar raises ButtonClick.</summary>
+    Public Sub ClickButton(ByVal button As ToolBarButton)
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(button.Parent, New Object() {New ToolBarButtonClickEventArgs(button)})
+    End Sub
+
     ''' <summary>Reads a private field of formReadings, for what no control shows.</summary>
     Public Function Field(ByVal form As formReadings, ByVal name As String) As Object
         Return GetType(formReadings).GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static).GetValue(form)
