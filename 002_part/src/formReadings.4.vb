@@ -786,11 +786,6 @@ Partial Public Class formReadings
 
     Private Sub AddHandlerForContextMenus()
 
-        ContextMenuReadings.MenuItems.Add("-")
-        ' The items of ContextMenuBars are merged in after the separator, so the readings context
-        ' menu also carries the bar items.
-        ContextMenuReadings.MergeMenu(ContextMenuBars)
-
         ''Readings ContextMenuReadings
         ''select all and copy
         AddHandler cmItemSelectAllandCopy.Click, AddressOf MenuItemSelectAllCopy_Click
@@ -824,6 +819,13 @@ Partial Public Class formReadings
         ' format options for new background picture directory
         AddHandler cmItemFmtBackgroundPicture.Click, AddressOf MenuItemFmtBackgroundImage_Click
         AddHandler cmItemFmtThemeSave.Click, AddressOf MenuItemThemeSave_Click
+
+        ContextMenuReadings.MenuItems.Add("-")
+        ' The items of ContextMenuBars are merged in after the separator, so the readings context
+        ' menu also carries the bar items. Mono merges unlinked copies that keep only the handlers
+        ' joined so far, so the merge comes last, and the ChangeView subs set the copies' check
+        ' marks and visibility as well.
+        ContextMenuReadings.MergeMenu(ContextMenuBars)
     End Sub
 
 #End Region

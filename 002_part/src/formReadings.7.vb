@@ -431,6 +431,7 @@ Partial Public Class formReadings
 			viewToolBar = False
 			Me.MenuItemViewToolBars.Text = "Show T&ool Bar"
 			Me.cmItemToolBars.Checked = False
+			Me.ContextMenuReadings.MenuItems(6).Checked = False
 
 			With Me.PanelToolBars
 				.Enabled = False
@@ -446,6 +447,7 @@ Partial Public Class formReadings
 			viewToolBar = True
 			Me.MenuItemViewToolBars.Text = "Hide T&ool Bar"
 			Me.cmItemToolBars.Checked = True
+			Me.ContextMenuReadings.MenuItems(6).Checked = True
 
 			With Me.PanelToolBars
 				.Enabled = True
@@ -479,6 +481,7 @@ Partial Public Class formReadings
 			Me.StatusBarReadings.Visible = False
 
 			Me.cmItemStatusBar.Checked = False
+			Me.ContextMenuReadings.MenuItems(7).Checked = False
 		Else
 			Me.MenuItemViewStatusBar.Text = "Hide St&atus Bar"
 			viewStatusBar = True
@@ -486,6 +489,7 @@ Partial Public Class formReadings
 			Me.StatusBarReadings.Visible = True
 
 			Me.cmItemStatusBar.Checked = True
+			Me.ContextMenuReadings.MenuItems(7).Checked = True
 		End If
 
 	End Sub
@@ -531,10 +535,12 @@ Partial Public Class formReadings
 			Me.cmItemToolBars.Visible = False
 			Me.cmItemStatusBar.Enabled = False
 			Me.cmItemStatusBar.Visible = False
-			' Context menu entries 1 and 5 are chosen by position, so reordering
+			' Context menu entries 1 and 5 to 7 are chosen by position, so reordering
 			' ContextMenuReadings changes which entries hide.
 			Me.ContextMenuReadings.MenuItems(1).Visible = False
 			Me.ContextMenuReadings.MenuItems(5).Visible = False
+			Me.ContextMenuReadings.MenuItems(6).Visible = False
+			Me.ContextMenuReadings.MenuItems(7).Visible = False
 
 			With Me.PanelToolBars
 				.Enabled = True
@@ -588,6 +594,8 @@ Partial Public Class formReadings
 			Me.cmItemStatusBar.Visible = True
 			Me.ContextMenuReadings.MenuItems(1).Visible = True
 			Me.ContextMenuReadings.MenuItems(5).Visible = True
+			Me.ContextMenuReadings.MenuItems(6).Visible = True
+			Me.ContextMenuReadings.MenuItems(7).Visible = True
 
 			With Me.PanelToolBars
 				.Enabled = False
