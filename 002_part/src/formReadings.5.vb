@@ -542,7 +542,8 @@ Partial Public Class formReadings
 
         Dim rtb As New RichTextBox
         rtb = LabelToRichText() 'Label to rich text box
-        rtb.SelectAll()
+        ' Mono's SelectAll selects nothing when the text ends in a line break, as this one does.
+        rtb.Select(0, rtb.TextLength)
         rtb.Copy()
 
     End Sub
