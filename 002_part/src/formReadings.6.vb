@@ -538,9 +538,6 @@ LocalErrHandler:
             menuMain.MenuItems.Add(MenuItem20)
         End If
 
-        ' Display the ContextMenu on the Toolbar at the same position as the BibleButton.
-        menuMain.Show(ToolBarReadings, New Point(ToolBarBibles.Rectangle.Left, ToolBarBibles.Rectangle.Bottom))
-
         ' Add the event handler.
         AddHandler menuItem1.Click, AddressOf MenuItemBible1_Click
         AddHandler menuItem2.Click, AddressOf MenuItemBible2_Click
@@ -562,5 +559,9 @@ LocalErrHandler:
         AddHandler MenuItem18.Click, AddressOf MenuItemBible18_Click
         AddHandler MenuItem19.Click, AddressOf MenuItemBible19_Click
         AddHandler MenuItem20.Click, AddressOf MenuItemBible20_Click
+
+        ' Display the ContextMenu on the Toolbar at the same position as the BibleButton. Show
+        ' returns only after the menu closes, and the chosen item's Click is raised before that.
+        menuMain.Show(ToolBarReadings, New Point(ToolBarBibles.Rectangle.Left, ToolBarBibles.Rectangle.Bottom))
     End Sub
 End Class
