@@ -340,8 +340,10 @@ Partial Public Class formReadings
         Me.MenuItemBible.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemBibleNext, Me.MenuItemBibleSelect, Me.MenuItemBibleInformation})
         Me.MenuItemBible.Text = "&Bible"
         'MenuItemBibleNext
+        Me.MenuItemBibleNext.Enabled = False
         Me.MenuItemBibleNext.Index = 0
         Me.MenuItemBibleNext.Text = "&Next Bible"
+        Me.MenuItemBibleNext.Visible = False
         'MenuItemBibleSelect
         Me.MenuItemBibleSelect.Index = 1
         Me.MenuItemBibleSelect.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItemBible1, Me.MenuItemBible2, Me.MenuItemBible3, Me.MenuItemBible4, Me.MenuItemBible5, Me.MenuItemBible6, Me.MenuItemBible7, Me.MenuItem67, Me.MenuItemBible8, Me.MenuItemBible9M, Me.MenuItemBible10M, Me.MenuItem59, Me.MenuItemBible13, Me.MenuItemBible14, Me.MenuItemBible15, Me.MenuItemBible16, Me.MenuItemBible17, Me.MenuItemBible12})

@@ -269,8 +269,7 @@ Public Class DateReadingBibleTests
     Public Sub NextBibleSkipsTheBiblesNotInstalledAndWraps()
         Dim form As formReadings = StartOn(#12/15/2026#)
         Try
-            Assert.True(form.MenuItemBibleNext.Enabled AndAlso form.MenuItemBibleNext.Visible)
-            form.MenuItemBibleNext.PerformClick()
+            ClickButton(form.ToolBarBibleNext)
             AssertBible(form, "King James Version", "28 But what think ye?")
             ClickButton(form.ToolBarBibleNext)
             AssertBible(form, "Douay-Rheims Bible", "28 But what think you?")
