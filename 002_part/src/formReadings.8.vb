@@ -242,7 +242,8 @@ Partial Public Class formReadings
             ' An empty filename means the theme has no image, so both image fields are cleared.
             If Len(dsUS.Tables("dtSettingsTable").Rows(0).Item("strImageFilename").ToString) > 0 Then
                 strImageFilename = dsUS.Tables("dtSettingsTable").Rows(0).Item("strImageFilename").ToString
-                Theme.Background.BackgroundImage = New Bitmap(strImageFilename)
+                ' Mono's GDI+ does not map "\" to "/" as MONO_IOMAP does for file access.
+                Theme.Background.BackgroundImage = New Bitmap(strImageFilename.Replace("\", "/"))
                 Theme.Background.ImageFilename = strImageFilename
             Else
                 Theme.Background.ImageFilename = Nothing

@@ -155,8 +155,8 @@ Public Class formThemeDialog
                 strImageFullPath = dataSetOleDb.Tables("dtSettingsTable").Rows(nSelectedTheme).Item("strImageFilename").ToString
                 Try
                     ' A missing or unreadable image file flags the settings file as invalid and
-                    ' closes the dialog.
-                    Panel2.BackgroundImage = New System.Drawing.Bitmap(strImageFullPath)
+                    ' closes the dialog. Mono's GDI+ does not map "\" to "/" as MONO_IOMAP does.
+                    Panel2.BackgroundImage = New System.Drawing.Bitmap(strImageFullPath.Replace("\", "/"))
                 Catch ex As Exception
                     MsgBox(ex.Source() + vbCrLf + ex.Message + vbCrLf + vbCrLf + strImageFullPath + " not found.", MsgBoxStyle.Exclamation, "Theme: List Box 1 Selected Index Changed")
                     formReadings.ValidSettingsUserFile = False
