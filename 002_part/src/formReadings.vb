@@ -74,8 +74,11 @@ Partial Public Class formReadings
         ' Get the company name, product name, version, header and footer.
         strCompanyName = MyBase.CompanyName
         strProductName = MyBase.ProductName
+        ' Mono's Control.ProductVersion is always "1.0.0.0", so the product version is read from the
+        ' file's version resource, where .NET finds it too.
+        Dim strFileProductVersion As String = Diagnostics.FileVersionInfo.GetVersionInfo(Me.GetType().Assembly.Location).ProductVersion
         strProductVersion = Microsoft.VisualBasic.Mid _
-                             (MyBase.ProductVersion, 1, MyBase.ProductVersion.LastIndexOf("."))
+                             (strFileProductVersion, 1, strFileProductVersion.LastIndexOf("."))
         strHeader = strTitle
         strFooter = "Holy Bible Project: Daily Readings"
 
