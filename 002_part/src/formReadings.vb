@@ -74,8 +74,8 @@ Partial Public Class formReadings
         ' Get the company name, product name, version, header and footer.
         strCompanyName = MyBase.CompanyName
         strProductName = MyBase.ProductName
-        ' Mono's Control.ProductVersion is always "1.0.0.0", so the product version is read from the
-        ' file's version resource, where .NET finds it too.
+        ' Mono's Control.ProductVersion is always "1.0.0.0", so the product version ("1.0.0") is read
+        ' from the program file's version resource.
         Dim strFileProductVersion As String = Diagnostics.FileVersionInfo.GetVersionInfo(Me.GetType().Assembly.Location).ProductVersion
         strProductVersion = Microsoft.VisualBasic.Mid _
                              (strFileProductVersion, 1, strFileProductVersion.LastIndexOf("."))
