@@ -671,10 +671,9 @@ Partial Public Class formReadings
     End Sub
 
     Private Sub formReadings_Activated(ByVal sender As System.Object, _
-                                            ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
+                                            ByVal e As System.EventArgs) Handles Me.Activated
         ' Activated fires each time the form gets focus. Clearing FirstLoad first makes the
-        ' default view and start-up option run only once. Under Mono with no window manager the
-        ' form is never activated, so its first showing (Shown) starts them too.
+        ' default view and start-up option run only once.
         If FirstLoad Then
             FirstLoad = False
             ' The form is hidden first, so ActivateStartUpOption alone decides whether it is
