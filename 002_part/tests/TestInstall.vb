@@ -63,6 +63,9 @@ Public Module TestInstall
         Try
             Dim form As New formReadings()
             form.Show()
+            ' A window manager activates the shown window, and the program applies its start-up
+            ' views then; Xvfb has none, so Mono never raises Activated by itself.
+            GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {EventArgs.Empty})
             Application.DoEvents()
             Return form
         Finally

@@ -6,19 +6,13 @@ Public Class ViewFormatFileTests
 
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    ''' <summary>
-    ''' Starts the program and raises Activated, as a window manager does when the shown window
-    ''' gets the focus: the default views are applied there. Xvfb has no window manager, so Mono
-    ''' never raises it by itself. The reading is then the one of 15 December 2026.
-    ''' </summary>
+    ''' <summary>Starts the program on the reading of 15 December 2026.</summary>
     Private Shared Function Start() As formReadings
         Dim form As formReadings = StartReadings(New DialogAnswerer(
             Function(f)
                 If TypeOf f Is formDateDialog Then CType(f, formDateDialog).MonthCalendar1.SetDate(#12/15/2026#)
                 Return DialogResult.OK
             End Function))
-        GetType(Form).GetMethod("OnActivated", Hidden).Invoke(form, New Object() {EventArgs.Empty})
-        Application.DoEvents()
         Using New DialogAnswerer()
             Run(form, "ChangeDate", #12/15/2026#)
         End Using
