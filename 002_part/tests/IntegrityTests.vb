@@ -72,7 +72,7 @@ Public Class IntegrityTests
         Directory.CreateDirectory(strDir & "user")
         File.Copy(strDir & "settings.dat", strDir & "user/settings.duo")
         ThemeStartUpTests.Sqlite(strDir & "user/settings.duo", "DROP TABLE StartUp")
-        Dim answerer As New DialogAnswerer(AddressOf ThemeStartUpTests.PickGuideDay)
+        Dim answerer As New DialogAnswerer(AddressOf PickGuideDay)
         Dim form As formReadings = ShowReadings(answerer)
         Try
             Assert.Contains("Initialize Settings Start-up: ", answerer.SeenText())

@@ -3,14 +3,6 @@ Imports System.Reflection
 ''' <summary>The start on an install folder, and the verse-list rules the reading rests on.</summary>
 Public Class ReadingTests
 
-    ''' <summary>Answers the date dialog with a day of the guide, should today lie outside it.</summary>
-    Private Shared Function PickGuideDay(ByVal form As Form) As DialogResult
-        If TypeOf form Is formDateDialog Then
-            CType(form, formDateDialog).MonthCalendar1.SetDate(#12/15/2026#)
-        End If
-        Return DialogResult.OK
-    End Function
-
     ''' <summary>Runs the program's verse-list reader on the current Bible and returns the numbered text.</summary>
     Private Shared Function Narration(ByVal form As formReadings, ByVal verseList As String) As String
         GetType(formReadings).GetMethod("ReadVerseNarration", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {verseList})

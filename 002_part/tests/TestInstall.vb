@@ -73,6 +73,14 @@ Public Module TestInstall
         End Try
     End Function
 
+    ''' <summary>Answers the date dialog with a day of the guide, should today lie outside it.</summary>
+    Public Function PickGuideDay(ByVal form As Form) As DialogResult
+        If TypeOf form Is formDateDialog Then
+            CType(form, formDateDialog).MonthCalendar1.SetDate(#12/15/2026#)
+        End If
+        Return DialogResult.OK
+    End Function
+
     ''' <summary>Leaves the program as its Exit does and disposes the form.</summary>
     Public Sub ExitReadings(ByVal form As formReadings)
         Using New DialogAnswerer(Function(f) DialogResult.Yes)

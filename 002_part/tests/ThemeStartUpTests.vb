@@ -3,14 +3,6 @@ Imports System.Reflection
 ''' <summary>Themes, start-up options, the tray icon, hiding and exit, and the rules they rest on.</summary>
 Public Class ThemeStartUpTests
 
-    ''' <summary>Answers the date dialog with a day of the guide, should today lie outside it.</summary>
-    Friend Shared Function PickGuideDay(ByVal form As Form) As DialogResult
-        If TypeOf form Is formDateDialog Then
-            CType(form, formDateDialog).MonthCalendar1.SetDate(#12/15/2026#)
-        End If
-        Return DialogResult.OK
-    End Function
-
     ''' <summary>
     ''' Starts the program on a new install folder whose path ends in "\", as the program's own
     ''' (Application.StartupPath &amp; "\") does.

@@ -8,11 +8,7 @@ Public Class ViewFormatFileTests
 
     ''' <summary>Starts the program on the reading of 15 December 2026.</summary>
     Private Shared Function Start() As formReadings
-        Dim form As formReadings = StartReadings(New DialogAnswerer(
-            Function(f)
-                If TypeOf f Is formDateDialog Then CType(f, formDateDialog).MonthCalendar1.SetDate(#12/15/2026#)
-                Return DialogResult.OK
-            End Function))
+        Dim form As formReadings = StartReadings(New DialogAnswerer(AddressOf PickGuideDay))
         Using New DialogAnswerer()
             Run(form, "ChangeDate", #12/15/2026#)
         End Using
