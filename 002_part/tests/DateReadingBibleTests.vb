@@ -188,46 +188,6 @@ Public Class DateReadingBibleTests
 
 #Region "Bibles"
 
-    ''' <summary>
-    ''' Chooses an item of the next pop-up menu formReadings shows, as a click on it does, and keeps
-    ''' the texts of the items listed; without the chosen item it closes the menu. Mono runs a shown
-    ''' menu in a loop of its own, where timers do not tick outside Application.Run, so the picker
-    ''' posts itself to the form's message queue, which that loop empties, until the menu is up.
-    ''' </summary>
-    Private Class PopUpMenuPicker
-
-        Public ReadOnly Listed As New List(Of String)
-        Private ReadOnly form As Form
-        Private ReadOnly choice As String
-        Private nTries As Integer
-
-        Public Sub New(ByVal form As Form, ByVal choice As String)
-            Me.form = form
-            Me.choice = choice
-            form.BeginInvoke(New MethodInvoker(AddressOf Pick))
-        End Sub
-
-        Private Sub Pick()
-            ' The form's ActiveTracker follows the menu while it is shown.
-            Dim tracker As Object = GetType(Control).GetProperty("ActiveTracker", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form, Nothing)
-            Dim menu As ContextMenu = If(tracker Is Nothing, Nothing, TryCast(tracker.GetType().GetField("TopMenu").GetValue(tracker), ContextMenu))
-            If menu Is Nothing Then
-                nTries += 1
-                If nTries < 1000 Then form.BeginInvoke(New MethodInvoker(AddressOf Pick))
-                Return
-            End If
-            Dim items As List(Of MenuItem) = menu.MenuItems.Cast(Of MenuItem)().ToList()
-            Listed.AddRange(items.Select(Function(item) item.Text.Trim()))
-            Dim chosen As MenuItem = items.FirstOrDefault(Function(item) item.Text.Trim() = choice)
-            If chosen Is Nothing Then
-                tracker.GetType().GetMethod("Deactivate", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(tracker, Nothing)
-            Else
-                tracker.GetType().GetMethod("ExecFocusedItem", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tracker, New Object() {menu, chosen})
-            End If
-        End Sub
-
-    End Class
-
     Private Shared Sub AssertBible(ByVal form As formReadings, ByVal name As String, ByVal textStart As String)
         Assert.Equal("Bible Reference: " & name, form.Label6.Text)
         Assert.Equal(name, form.StatusBarPanel1.Text)

@@ -38,24 +38,10 @@ Public Class ViewFormatFileTests
             End Sub)
     End Function
 
-    ''' <summary>
-    ''' Clicks a toolbar button whose menu drops down, and picks item from it as a user's click
-    ''' does. Mono's menu loop runs no timers, so the pick is posted from another thread.
-    ''' </summary>
+    ''' <summary>Clicks a toolbar button whose menu drops down, and picks item from it as a user's click does.</summary>
     Private Shared Sub ChooseFromDropDown(ByVal button As ToolBarButton, ByVal item As MenuItem)
-        Dim pick As New Threading.Thread(
-            Sub()
-                Threading.Thread.Sleep(200)
-                button.Parent.BeginInvoke(New MethodInvoker(
-                    Sub()
-                        Dim tracker As Object = GetType(Menu).GetField("tracker", Hidden).GetValue(button.DropDownMenu)
-                        tracker.GetType().GetMethod("Deactivate", Hidden).Invoke(tracker, Nothing)
-                        item.PerformClick()
-                    End Sub))
-            End Sub)
-        pick.Start()
+        Dim picker As New PopUpMenuPicker(button.Parent.FindForm(), item.Text.Trim())
         ClickButton(button)
-        pick.Join()
     End Sub
 
     Private Shared Sub Run(ByVal form As formReadings, ByVal method As String, ByVal ParamArray args As Object())
