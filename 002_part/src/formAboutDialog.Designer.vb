@@ -63,7 +63,7 @@ Partial Class formAboutDialog
         '
         Me.Label5.Location = New System.Drawing.Point(12, 164)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(336, 36)
+        Me.Label5.Size = New System.Drawing.Size(336, 40)
         Me.Label5.TabIndex = 4
         '
         'Label6
