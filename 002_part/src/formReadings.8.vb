@@ -59,7 +59,7 @@ Partial Public Class formReadings
             If DialogBI.ShowDialog = DialogResult.OK Then
                 ' New Bitmap throws if the file is not a readable image, which sends control to
                 ' the Catch.
-                Theme.Background.BackgroundImage = New Bitmap(DialogBI.FileName)
+                Theme.Background.BackgroundImage = New Bitmap(DialogBI.FileName.Replace("\", "/"))
                 Theme.Background.ImageFilename = DialogBI.FileName
                 PanelReadings.BackgroundImage = Theme.Background.BackgroundImage
             End If

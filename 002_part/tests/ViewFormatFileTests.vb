@@ -313,7 +313,7 @@ Public Class ViewFormatFileTests
                 form.MenuItemFmtBackgroundTexture.PerformClick()
             End Using
             Assert.Equal(formReadings.strBackgroundPath, folder)
-            Using TypeFile(formReadings.strBackgroundPath.Replace("\", "/") & "texture.jpg")
+            Using TypeFile("texture.JPG")
                 form.MenuItemFmtBackgroundTexture.PerformClick()
             End Using
             Assert.NotNull(form.PanelReadings.BackgroundImage)
