@@ -133,7 +133,7 @@ Public Class DialogAnswerer
 
     Private Sub timerAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timerAnswer.Tick
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If form.Modal AndAlso form.Visible AndAlso form.Tag IsNot Me Then
+            If form.Modal AndAlso form.Visible AndAlso form.Tag IsNot Me AndAlso StopThumbnails(form) Then
                 form.Tag = Me
                 Seen.Add(form.Text & ": " & MessageText(form))
                 Dim result As DialogResult = If(MessageText(form).Length > 0 OrElse form.GetType().Name = "MessageBoxForm", DialogResult.OK, DialogResult.Cancel)
@@ -142,6 +142,30 @@ Public Class DialogAnswerer
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' Mono's file dialog makes its thumbnails on a thread that holds a lock while it waits for this
+    ''' thread to redraw an item, and the dialog's close waits for that lock. So while the lock is
+    ''' held, returns False and leaves the dialog for a later tick, which comes after this thread has
+    ''' served the redraw; else stops the thumbnails under the lock, as the close does, and returns True.
+    ''' </summary>
+    Private Shared Function StopThumbnails(ByVal form As Form) As Boolean
+        Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim owner As FieldInfo = form.GetType().GetField("owner", Hidden)
+        Dim dialog As FileDialog = If(owner Is Nothing, Nothing, TryCast(owner.GetValue(form), FileDialog))
+        If dialog Is Nothing Then Return True
+        Dim view As Object = GetType(FileDialog).GetField("mwfFileView", Hidden).GetValue(dialog)
+        Dim creator As Object = view.GetType().GetField("thumbCreator", Hidden).GetValue(view)
+        If creator Is Nothing Then Return True
+        Dim lockThumbnails As Object = creator.GetType().GetField("lockobject", Hidden).GetValue(creator)
+        If Not Threading.Monitor.TryEnter(lockThumbnails) Then Return False
+        Try
+            view.GetType().GetMethod("StopThumbnailCreation", Hidden).Invoke(view, Nothing)
+        Finally
+            Threading.Monitor.Exit(lockThumbnails)
+        End Try
+        Return True
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         timerAnswer.Stop()
