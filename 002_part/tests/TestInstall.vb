@@ -127,6 +127,13 @@ Public Class DialogAnswerer
         Return CStr(fieldText.GetValue(form))
     End Function
 
+    ''' <summary>The font, colour or file dialog that Mono shows in form, held in its field "owner", or Nothing.</summary>
+    Public Shared Function CommonDialogOf(ByVal form As Form) As CommonDialog
+        Dim fieldOwner As FieldInfo = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If fieldOwner Is Nothing Then Return Nothing
+        Return CType(fieldOwner.GetValue(form), CommonDialog)
+    End Function
+
     Public Function SeenText() As String
         Return String.Join(vbLf, Seen)
     End Function
@@ -151,8 +158,7 @@ Public Class DialogAnswerer
     ''' </summary>
     Private Shared Function StopThumbnails(ByVal form As Form) As Boolean
         Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim owner As FieldInfo = form.GetType().GetField("owner", Hidden)
-        Dim dialog As FileDialog = If(owner Is Nothing, Nothing, TryCast(owner.GetValue(form), FileDialog))
+        Dim dialog As FileDialog = TryCast(CommonDialogOf(form), FileDialog)
         If dialog Is Nothing Then Return True
         Dim view As Object = GetType(FileDialog).GetField("mwfFileView", Hidden).GetValue(dialog)
         Dim creator As Object = view.GetType().GetField("thumbCreator", Hidden).GetValue(view)

@@ -16,15 +16,14 @@ Public Class ViewFormatFileTests
     End Function
 
     ''' <summary>
-    ''' Answers the font, colour or file dialog that opens: Mono shows a CommonDialog in a form
-    ''' whose field "owner" holds it, and fill sets it up. Message boxes get OK.
+    ''' Answers the font, colour or file dialog that opens, which fill sets up. Message boxes get OK.
     ''' </summary>
     Private Shared Function Answer(ByVal fill As Action(Of CommonDialog)) As DialogAnswerer
         Return New DialogAnswerer(
             Function(f)
-                Dim owner As FieldInfo = f.GetType().GetField("owner", Hidden)
-                If owner Is Nothing Then Return DialogResult.OK
-                fill(CType(owner.GetValue(f), CommonDialog))
+                Dim dialog As CommonDialog = DialogAnswerer.CommonDialogOf(f)
+                If dialog Is Nothing Then Return DialogResult.OK
+                fill(dialog)
                 Return If(f.DialogResult = DialogResult.None, DialogResult.OK, f.DialogResult)
             End Function)
     End Function
@@ -307,7 +306,7 @@ Public Class ViewFormatFileTests
             ' The texture dialog opens in the background folder.
             Dim folder As String = Nothing
             Using New DialogAnswerer(Function(f)
-                                         folder = CType(f.GetType().GetField("owner", Hidden).GetValue(f), FileDialog).InitialDirectory
+                                         folder = CType(DialogAnswerer.CommonDialogOf(f), FileDialog).InitialDirectory
                                          Return DialogResult.Cancel
                                      End Function)
                 form.MenuItemFmtBackgroundTexture.PerformClick()
