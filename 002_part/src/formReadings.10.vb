@@ -99,12 +99,13 @@ Partial Public Class formReadings
 
         ' Retrieve check sums from settings file
         ' - Connects to and read Information table inside Settings.dat
+        Dim myConnection As OleDbConnection = Nothing
         Try
             ' Stays True unless the read throws or the Information table has no rows.
             bSettingsValid = True
             Dim strSettingsPath As String = strSettingsPathFilename
             ' Instantiate a new OleDb connection.
-            Dim myConnection As New OleDbConnection("Provider=" & _
+            myConnection = New OleDbConnection("Provider=" & _
                                                     "Microsoft.Jet.OLEDB.4.0;" & _
                                                     "User ID=Admin;Data Source=" & _
                                                     strSettingsPath & _
@@ -147,6 +148,7 @@ Partial Public Class formReadings
             myDataSet.Dispose()
         Catch ex As System.Exception
             ' Setting file error
+            If Not (myConnection Is Nothing) Then myConnection.Dispose()
             bSettingsValid = False
             ' Unlike the empty-table branch, this path leaves strSettingsName and
             ' strSettingsVersion holding whatever they held before. That value is later compared
@@ -177,7 +179,7 @@ Partial Public Class formReadings
         Try
             Dim strPath As String = strProjDataPathFilename
             ' Instantiate a new OleDb connection.
-            Dim myConnection As New OleDbConnection("Provider=" & _
+            myConnection = New OleDbConnection("Provider=" & _
                                                 "Microsoft.Jet.OLEDB.4.0;" & _
                                                 "User ID=Admin;Data Source=" & _
                                                 strPath & _

@@ -45,6 +45,12 @@ Partial Public Class formReadings
         ' Exits if file does not exist.
         If Not File.Exists(strProjDataPathFilename) Then Return False
 
+        ' Open the database file.
+        Dim connect As New OleDbConnection _
+            ("Provider=Microsoft.Jet.OLEDB.4.0;User ID=Admin;" & _
+            "Data Source=" & strProjDataPathFilename & _
+            ";Mode=Read;Jet OLEDB:Database Password=PROJDATA_DB_PASSWORD")
+
         Try
 
             ' The result starts True and each failed check only clears it, so every table is still
@@ -57,11 +63,6 @@ Partial Public Class formReadings
                 File.SetAttributes(strProjDataPathFilename, FileAttributes.ReadOnly)
             End If
 
-            ' Open the database file.
-            Dim connect As New OleDbConnection _
-                ("Provider=Microsoft.Jet.OLEDB.4.0;User ID=Admin;" & _
-                "Data Source=" & strProjDataPathFilename & _
-                ";Mode=Read;Jet OLEDB:Database Password=PROJDATA_DB_PASSWORD")
             connect.Open()
 
             ' Verify Information.
@@ -166,6 +167,7 @@ Partial Public Class formReadings
 
         Catch ex As Exception
             ' Error Encounter.
+            connect.Dispose()
             ValidateProjectDataFile = False
         End Try
 
@@ -577,7 +579,9 @@ Partial Public Class formReadings
                 File.Copy(strPathFilename, strSettingsUserPathFilename)
                 File.SetAttributes(strSettingsUserPathFilename, FileAttributes.Normal)
             Else
+                ' A missing source file is not valid, whatever copy an earlier run left behind.
                 ValidateASCIIValueCount = False
+                Exit Function
             End If
 
             ' Create form for processing statistics.
@@ -596,8 +600,6 @@ Partial Public Class formReadings
             frmBar.Refresh()
             Me.Refresh()
 
-            ' If the source file was missing, no copy was made, so FileLen normally throws here
-            ' and the Catch returns False.
             lngFileLength = FileLen(strSettingsUserPathFilename)
 
             ' Uses the fixed file number 1, which must not be open anywhere else during this call.

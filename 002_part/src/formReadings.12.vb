@@ -282,6 +282,7 @@ Partial Public Class formReadings
             If reader.HasRows = True Then
                 While reader.Read
                     If System.IO.Directory.GetParent(strFile).ToString & "\" & reader.GetValue(0) = strFile Then
+                        booleanValidated = True
                     End If
                 End While
             Else
@@ -310,11 +311,12 @@ Partial Public Class formReadings
     End Function
 
     Private Sub UpdateSettingsFileInstallPath()
-        Try
-            Dim path As String = strSettingsPathFilename
-            Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;User ID=Admin;Data Source=" & path & ";Mode=Read;Jet OLEDB:Database Password=SETTINGS_DB_PASSWORD"
+        Dim path As String = strSettingsPathFilename
+        ' ReadWrite, as the install path is written back below.
+        Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;User ID=Admin;Data Source=" & path & ";Mode=ReadWrite;Jet OLEDB:Database Password=SETTINGS_DB_PASSWORD"
 
-            Dim connection As New OleDbConnection(connectionString)
+        Dim connection As New OleDbConnection(connectionString)
+        Try
             Dim myOleDbCommand As OleDbCommand
             Dim myOleDbDataAdapter As OleDbDataAdapter = New OleDbDataAdapter()
             Dim myDataSet As DataSet = New DataSet()
@@ -341,6 +343,8 @@ Partial Public Class formReadings
             Exit Sub
         Catch excpt As Exception
             MsgBox(excpt.Source & vbNewLine & excpt.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.DefaultButton1, "InitializeSettings")
+            connection.Close()
+            connection.Dispose()
             ' Unlike the other settings routines, this one rethrows after showing the message, so
             ' the caller must handle the failure.
             Throw excpt

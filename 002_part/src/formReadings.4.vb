@@ -69,6 +69,7 @@ Partial Public Class formReadings
     Public Shared dateMax, dateMin, dateSelected As Date
     Private dateFound As Boolean
     Private dateToday As Date
+    Private dateLastTick As Date = Now
 
 #End Region
 
@@ -345,9 +346,9 @@ Partial Public Class formReadings
 
         For i = 1 To nBibleMax
             Bible(i).FilenameFound = False
+            Dim dbConnection As OleDbConnection = Nothing
             Try
                 Dim strPath As String = strBibleDataPath + Bible(i).Filename
-                Dim dbConnection As OleDbConnection
                 Dim strConnectionString As String
 
                 strConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;" _
@@ -380,7 +381,7 @@ Partial Public Class formReadings
                 If Bible(i).FilenameFound Then nBibleInstalled += 1
 
             Catch ex As Exception
-
+                If Not (dbConnection Is Nothing) Then dbConnection.Dispose()
             End Try
         Next
 
@@ -420,9 +421,9 @@ Partial Public Class formReadings
         If Not System.IO.File.Exists(strSettingsUserPathFilename) Then
             CopySettingsToSettingsUser()
         End If
+        Dim dbConnection As OleDbConnection = Nothing
         Try
             Dim strPath As String = strSettingsUserPathFilename
-            Dim dbConnection As OleDbConnection
             Dim oleDbAdapater As OleDbDataAdapter = New OleDbDataAdapter
             Dim dSetReadEnt As DataSet = New DataSet
             Dim strConnectionString As String
@@ -530,6 +531,7 @@ Partial Public Class formReadings
             oleDbAdapater.Dispose()
             dSetReadEnt.Dispose()
         Catch ex As Exception
+            If Not (dbConnection Is Nothing) Then dbConnection.Dispose()
             ' Any failure while reading the settings marks the file invalid, and
             ' ActivateStartUpOption then shows the readings whatever the Activate flags hold.
             ' Those flags are not reset here.

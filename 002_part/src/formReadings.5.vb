@@ -514,6 +514,7 @@ Partial Public Class formReadings
                 'create a rich text box
                 Dim rtb As New RichTextBox
                 rtb = LabelToRichText() 'Label to rich text box
+                If rtb Is Nothing Then Exit Try
                 rtb.AutoSize = True
                 rtb.AppendText("")
 
@@ -542,6 +543,8 @@ Partial Public Class formReadings
 
         Dim rtb As New RichTextBox
         rtb = LabelToRichText() 'Label to rich text box
+        ' Nothing comes back when the text could not be built; the message has been shown.
+        If rtb Is Nothing Then Exit Sub
         ' Mono's SelectAll selects nothing when the text ends in a line break, as this one does.
         rtb.Select(0, rtb.TextLength)
         rtb.Copy()

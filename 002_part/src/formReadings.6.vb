@@ -90,12 +90,13 @@ Partial Public Class formReadings
         nSpace = 0
         nBooks = 0
         nChIndex = 0
-        ' Finds the space between book and chapter within the head. When the list starts with a
-        ' digit, as in "1 John 3:16", the first space belongs to the book name, so it is skipped
-        ' once through bAsterisk and the next space is taken. Example: space at 7 and colon at 9
-        ' give strBook = "1 John" and chapter "3".
+        ' Finds the space between book and chapter within the head: the last one before the
+        ' colon, so a book name may hold spaces, as in "Song of Songs 2:8". When the list starts
+        ' with a digit, as in "1 John 3:16", the first space belongs to the book name and is
+        ' skipped through bAsterisk. Example: space at 7 and colon at 9 give strBook = "1 John"
+        ' and chapter "3".
         For j = 1 To nVerseMax
-            If nSpace = 0 And VL1(j) = " " Then
+            If VL1(j) = " " Then
                 'VL$ always starts with Book and followed by a space
                 ' This is necessary check incase the given book name starts with a number such as 1 John
                 If Val(VL1(1)) > 0 And bAsterisk = False Then
@@ -275,6 +276,10 @@ Partial Public Class formReadings
                     vbCrLf & "You may consider other Bible reference to look for " & strVerseList & ".")
             strNarration = ""
             strVerseNarration = ""
+            cnnBible.Close()
+            cnnBible.Dispose()
+            daBible.Dispose()
+            dsBible.Dispose()
             Exit Sub
         End If
         dvBibleData = New DataView(dtBibleData)
@@ -391,6 +396,8 @@ LocalErrHandler:
         ' Both outputs are cleared so callers never see a partial passage.
         strNarration = ""
         strVerseNarration = ""
+        If Not (cnnBible Is Nothing) Then cnnBible.Dispose()
+        If Not (fs Is Nothing) Then fs.Dispose()
         Resume LocalExit
     End Sub
 
@@ -427,6 +434,9 @@ LocalErrHandler:
         End Try
     End Sub
 
+
+    ' The Bible menu last shown, released when the next one is built.
+    Private menuSelectBible As ContextMenu
 
     ' Add the contextmenu
     Private Sub ActivateContextMenuSelectBible()
@@ -562,6 +572,8 @@ LocalErrHandler:
 
         ' Display the ContextMenu on the Toolbar at the same position as the BibleButton. Show
         ' returns only after the menu closes, and the chosen item's Click is raised before that.
+        If Not (menuSelectBible Is Nothing) Then menuSelectBible.Dispose()
+        menuSelectBible = menuMain
         menuMain.Show(ToolBarReadings, New Point(ToolBarBibles.Rectangle.Left, ToolBarBibles.Rectangle.Bottom))
     End Sub
 End Class

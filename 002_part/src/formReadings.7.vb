@@ -88,9 +88,11 @@ Partial Public Class formReadings
 		Dim index As Object = sender.index
 
 		If index = MenuItemDateSelect.Index Then
+			Dim dateShown As Date = dateSelected
 			dateFound = False
 			' Cancelling the dialog keeps dateSelected, so the loop re-reads the current date and
-			' ends once the read date is in the guide.
+			' ends once the read date is in the guide. A date not found gives way to the date on
+			' show, so a later Cancel keeps that one.
 			Do Until dateFound = True
 				SelectDate()
 
@@ -98,7 +100,7 @@ Partial Public Class formReadings
 
 				If dateFound = False Then
 					VB.MsgBox("Selected date not found in the Daily Reading Guide.", VB.MsgBoxStyle.OkOnly, "Select Date")
-
+					dateSelected = dateShown
 				End If
 
 			Loop
@@ -222,13 +224,13 @@ Partial Public Class formReadings
 			Me.WindowState = winState
 		End If
 
-		' ToLongTimeString has one-second resolution, so the reminder fires only on a tick landing
-		' in that exact second. Ticks more than a second apart can skip it, and several ticks
-		' within it repeat the beep and ShowReadings.
-		If ActivateDailyTime = True And ActivateTime.ToLongTimeString = Now.ToLongTimeString Then
+		' The reminder fires once, on the first tick at or after its time of day today, however
+		' far the ticks drift.
+		If ActivateDailyTime = True And Today.Add(ActivateTime.TimeOfDay) > dateLastTick And Today.Add(ActivateTime.TimeOfDay) <= Now Then
 			Beep()
 			ShowReadings()
 		End If
+		dateLastTick = Now
 
 	End Sub
 

@@ -323,6 +323,7 @@ Partial Public Class formReadings
         Catch ex As Exception
             ' Any failure while reading the theme marks the settings file invalid and disables the
             ' related controls.
+            If Not (dbConnUS Is Nothing) Then dbConnUS.Dispose()
             ValidSettingsUserFile = False
             UpdateSettingsRelatedControls()
             MsgBox(ex.Source & vbCrLf & ex.Message & _
@@ -517,6 +518,12 @@ Partial Public Class formReadings
                 ' A cancelled dialog sets Description to Nothing, so a cancel or a blank name
                 ' leaves without saving anything.
                 If Len(Trim(Description)) = 0 Then
+                    InputDescription.Dispose()
+                    InputSettings.Dispose()
+                    dbConnUS.Dispose()
+                    dsUS.Dispose()
+                    odbadUS.Dispose()
+                    MdbCmdBuilder.Dispose()
                     Exit Sub
                 End If
                 'does the theme exist

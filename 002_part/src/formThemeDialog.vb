@@ -149,6 +149,12 @@ Public Class formThemeDialog
 
             Panel2.BackColor = dataSetOleDb.Tables("dtSettingsTable").Rows(nSelectedTheme).Item("BackColor")
 
+            ' The previous preview picture is released first, so it does not hold its file.
+            If Not (Panel2.BackgroundImage Is Nothing) Then
+                Panel2.BackgroundImage.Dispose()
+                Panel2.BackgroundImage = Nothing
+            End If
+
             Dim strImageFullPath As String
             ' An empty filename means no background picture, and the preview image is cleared.
             If Len(dataSetOleDb.Tables("dtSettingsTable").Rows(nSelectedTheme).Item("strImageFilename").ToString) > 0 Then
@@ -395,15 +401,19 @@ Public Class formThemeDialog
             End If
 
             ' Record whether the row is the start-up default before deleting it. After Delete()
-            ' its current values can no longer be read.
+            ' its current values can no longer be read. Theme 1 then takes the default flag.
             If dataSetOleDb.Tables("dtSettingsTable").Rows(nSelectedTheme).Item("DefaultSetting") = True Then
                 DefaultThemeDeleted = True
+                For Each drThemeOne As DataRow In dtSettings.Select("nTheme = 1")
+                    drThemeOne("DefaultSetting") = True
+                Next
             End If
 
             dataSetOleDb.Tables("dtSettingsTable").Rows(nSelectedTheme).Delete()
 
-            ' Picks just the row marked deleted, so Update issues a single DELETE.
-            Dim adrUpdated() As DataRow = dataSetOleDb.Tables("dtSettingsTable").Select(Nothing, Nothing, DataViewRowState.Deleted)
+            ' Picks the row marked deleted and the one given the default flag, so Update issues a
+            ' DELETE and at most one UPDATE.
+            Dim adrUpdated() As DataRow = dataSetOleDb.Tables("dtSettingsTable").Select(Nothing, Nothing, DataViewRowState.Deleted Or DataViewRowState.ModifiedCurrent)
 
             dbConnection.Open()
             dbDataAdapter.Update(adrUpdated)
@@ -413,6 +423,8 @@ Public Class formThemeDialog
         Catch ex As Exception
 
             MsgBox(ex.Source() + vbCrLf + ex.Message, MsgBoxStyle.Exclamation, "btnDelete")
+            ' The theme was not deleted, so the start-up default stays as it is.
+            DefaultThemeDeleted = False
             formReadings.ValidSettingsUserFile = False
             Me.Close()
 

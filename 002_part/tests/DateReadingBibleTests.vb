@@ -122,6 +122,17 @@ Public Class DateReadingBibleTests
             End Using
             AssertShows(form, #12/20/2026#, "Fourth Sunday of Advent", "DAILY GOSPEL",
                         "Holy Gospel of Jesus Christ according to Luke 1:26-38", "26 And in the sixth month")
+            ' Cancel after a day not in the guide keeps the day on show; a third date dialog would pick 16 December.
+            Dim pick As Func(Of Form, DialogResult) = PickDays(#1/5/2027#, #12/16/2026#)
+            Dim nDateDialogs As Integer = 0
+            Using answerer As New DialogAnswerer(Function(f)
+                                                     If TypeOf f Is formDateDialog Then nDateDialogs += 1
+                                                     Return If(nDateDialogs = 2 AndAlso TypeOf f Is formDateDialog, DialogResult.Cancel, pick(f))
+                                                 End Function)
+                ClickButton(form.ToolBarDateSelect)
+            End Using
+            Assert.Equal(2, nDateDialogs)
+            Assert.Equal(LongDate(#12/20/2026#), form.Label3.Text)
         Finally
             ExitReadings(form)
         End Try

@@ -64,6 +64,12 @@ Public Class ReadingTests
             ' A range that crosses into the next chapter.
             text = Narration(form, "1 John 1:5-2:2")
             Assert.Equal({"5", "6", "7", "8", "9", "10", "1", "2"}, VerseNumbers(text))
+            ' A book whose name has several words.
+            ThemeStartUpTests.Sqlite(formReadings.strBibleDataPath & "DRA.dat", "INSERT INTO BibleBooks VALUES (22, 1, 'Song of Songs', 'Canticle of Canticles', 'Cant'); " &
+                "INSERT INTO BibleVerses VALUES (22002008, 22, 2, 8, 'The voice of my beloved, behold he cometh leaping upon the mountains, skipping over the hills.');")
+            Using New DialogAnswerer()
+                Assert.StartsWith("8 The voice of my beloved", Narration(form, "Song of Songs 2:8"))
+            End Using
         Finally
             ExitReadings(form)
         End Try

@@ -396,6 +396,15 @@ Public Class ViewFormatFileTests
                 Assert.Contains("Holy Gospel of Jesus Christ according to Matthew 21:28-32", text)
                 Assert.Contains("Bible Reference: Douay-Rheims Bible", text)
             Next
+            ' A theme without a font cannot be formatted: the program says so and copies nothing.
+            Dim fieldTheme As FieldInfo = GetType(formReadings).GetField("Theme", Hidden)
+            Dim theme As formReadings.ThemeSettings = CType(fieldTheme.GetValue(form), formReadings.ThemeSettings)
+            theme.SubTitle.Font = Nothing
+            fieldTheme.SetValue(form, theme)
+            Using answerer As New DialogAnswerer()
+                form.MenuItemSelectAllCopy.PerformClick()
+                Assert.StartsWith("Label To RichText: ", answerer.SeenText())
+            End Using
         Finally
             ExitReadings(form)
         End Try
