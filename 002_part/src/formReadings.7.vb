@@ -225,12 +225,15 @@ Partial Public Class formReadings
 		End If
 
 		' The reminder fires once, on the first tick at or after its time of day today, however
-		' far the ticks drift.
-		If ActivateDailyTime = True And Today.Add(ActivateTime.TimeOfDay) > dateLastTick And Today.Add(ActivateTime.TimeOfDay) <= Now Then
+		' far the ticks drift. One reading of the clock serves the test and the next tick's start,
+		' so no moment falls between two ticks.
+		Dim dateTick As Date = Now
+		Dim dateReminder As Date = dateTick.Date.Add(ActivateTime.TimeOfDay)
+		If ActivateDailyTime = True And dateReminder > dateLastTick And dateReminder <= dateTick Then
 			Beep()
 			ShowReadings()
 		End If
-		dateLastTick = Now
+		dateLastTick = dateTick
 
 	End Sub
 
