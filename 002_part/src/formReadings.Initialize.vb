@@ -175,7 +175,7 @@ Partial Public Class formReadings
     Private Sub CheckPreviousInstance()
         If PrevInstance() Then
             MsgBox( _
-               "The Holy Bible Project application is already running in this workstation.  " + Chr(13) + Chr(10) + _
+               "The Holy Bible Project application is already running in this workstation.  " + vbCrLf + _
                "Please activate it by double-clicking its icon in the taskbar.", MsgBoxStyle.Exclamation, _
                "Previous Instance")
             End
@@ -192,8 +192,8 @@ Partial Public Class formReadings
     Private Sub CheckKeyPathsAndFiles()
         If Not ValidateKeyPathsAndFiles() Then
             MsgBox( _
-               "Error on installation paths and key files!" + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
-               "Please UNINSTALL and then REINSTALL the Holy Bible Project software from a valid Installation CD or setup file. " + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
+               "Error on installation paths and key files!" + vbCrLf + vbCrLf + _
+               "Please UNINSTALL and then REINSTALL the Holy Bible Project software from a valid Installation CD or setup file. " + vbCrLf + vbCrLf + _
                "The program will now close.", MsgBoxStyle.Critical, _
                "Initialize Variables")
             ' Me.Close comes before End, and End then stops the process without running the rest
@@ -259,7 +259,7 @@ Partial Public Class formReadings
                     strProjectDataVersionDate = drSelectProj.GetValue(3).tolongdatestring
                 End While
             Else
-                MsgBoxText &= "No version information data." + Chr(13) + Chr(10)
+                MsgBoxText &= "No version information data." + vbCrLf
                 FoundError = True
             End If
             drSelectProj.Close()
@@ -282,7 +282,7 @@ Partial Public Class formReadings
                 End While
                 nBibleMax = i
             Else
-                MsgBoxText &= "No bibles listed." + Chr(13) + Chr(10)
+                MsgBoxText &= "No bibles listed." + vbCrLf
                 FoundError = True
             End If
             drSelectBibleList.Close()
@@ -305,7 +305,7 @@ Partial Public Class formReadings
                     If drSelectDates.GetValue(0) > dateMax Then dateMax = drSelectDates.GetValue(0)
                 End While
             Else
-                MsgBoxText &= "No dates available in the daily guide." + Chr(13) + Chr(10)
+                MsgBoxText &= "No dates available in the daily guide." + vbCrLf
                 FoundError = True
             End If
             drSelectDates.Close()
@@ -316,19 +316,19 @@ Partial Public Class formReadings
             ' A missing version row, bible list or date list is gathered into one message, and
             ' then the program closes with End.
             If FoundError Then
-                MsgBox(MsgBoxText + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
+                MsgBox(MsgBoxText + vbCrLf + vbCrLf + _
                        "Please UNINSTALL and then REINSTALL the Holy Bible Project " + _
                        "software from a valid Installation CD or setup file. You may download the latest " + _
-                       "HBPSetup File at " + strInternetAddress.ToLower + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
+                       "HBPSetup File at " + strInternetAddress.ToLower + vbCrLf + vbCrLf + _
                        "The program will now close.", MsgBoxStyle.Critical, "Initialize Project Data Variables")
                 Me.Close()
                 End
             End If
         Catch ex As Exception
-            MsgBox(ex.Source + Chr(13) + Chr(10) + ex.Message + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
+            MsgBox(ex.Source + vbCrLf + ex.Message + vbCrLf + vbCrLf + _
                    "Please UNINSTALL and then REINSTALL the Holy Bible Project " + _
                    "software from a valid Installation CD or setup file.  You may download the latest " + _
-                   "HBPSetup File at " + strInternetAddress.ToLower + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
+                   "HBPSetup File at " + strInternetAddress.ToLower + vbCrLf + vbCrLf + _
                    "The program will now close.", MsgBoxStyle.Critical, _
                    "Initialize Project Data Variables")
             Me.Close()
@@ -387,8 +387,8 @@ Partial Public Class formReadings
 
         ' With no bible installed there is nothing to display, so the program closes.
         If nBibleInstalled = 0 Then
-            MsgBox("No bible reference installed." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
-                   "It is recommended that you download bible references from the Holy Bible Project website at " + strInternetAddress.ToLower + ", or you may UNINSTALL and then REINSTALL the Holy Bible Project software from a valid Installation CD or setup file. " + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
+            MsgBox("No bible reference installed." + vbCrLf + vbCrLf + _
+                   "It is recommended that you download bible references from the Holy Bible Project website at " + strInternetAddress.ToLower + ", or you may UNINSTALL and then REINSTALL the Holy Bible Project software from a valid Installation CD or setup file. " + vbCrLf + vbCrLf + _
                    "The program will now close.", MsgBoxStyle.Critical, _
                    "Initialize Bible Database Files")
             Me.Close()
@@ -538,9 +538,9 @@ Partial Public Class formReadings
             ValidSettingsUserFile = False
             UpdateSettingsRelatedControls()
 
-            MsgBox(ex.Source + Chr(13) + Chr(10) + _
-                   ex.Message + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
-                   "Start-Up Options, Theme and other settings related controls were disabled." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
+            MsgBox(ex.Source + vbCrLf + _
+                   ex.Message + vbCrLf + vbCrLf + _
+                   "Start-Up Options, Theme and other settings related controls were disabled." + vbCrLf + vbCrLf + _
                    "Run the Data Integrity Check in the Tools Menu to fix this error.", MsgBoxStyle.Critical, _
                    "Initialize Settings Start-up")
             Default_nTheme = 1
@@ -868,11 +868,11 @@ Partial Public Class formReadings
                     Dim strMsg As String = _
                     "You have set the Daily Readings viewing time at " + ActivateTime.ToShortTimeString + ".  " + _
                     "If you Exit now, Holy Bible Project will close and " + _
-                    "the automatic view time will not function." + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
-                    "Do you wish to confirm Exit and disregard the automatic view time?" + Chr(13) + Chr(10) + Chr(13) + Chr(10) + _
-                    "Click on 'Yes' to confirm Exit, or" + Chr(13) + Chr(10) + _
+                    "the automatic view time will not function." + vbCrLf + vbCrLf + _
+                    "Do you wish to confirm Exit and disregard the automatic view time?" + vbCrLf + vbCrLf + _
+                    "Click on 'Yes' to confirm Exit, or" + vbCrLf + _
                     "Click on 'No' to hide Daily Reading to taskbar icon, and restore at " + ActivateTime.ToShortTimeString + "." + _
-                    Chr(13) + Chr(10)
+                    vbCrLf
                     Dim ResponseYNC As Single = MsgBox(strMsg, MsgBoxStyle.YesNoCancel, "Exit Daily Readings")
 
                     ' Yes is the only answer that lets the close go ahead. Cancel leaves the form
