@@ -9,7 +9,7 @@ Public Class Form1
     <STAThread()> _
     Public Shared Sub Main()
         Dim strLnkFilespec, strLnkPath As String
-        Dim strLnkName As Object
+        Dim strLnkName As String
         Dim arrPaths() As String
         Dim intColonIndex As Integer
         Dim intSlashIndex As Integer

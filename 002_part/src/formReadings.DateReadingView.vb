@@ -161,24 +161,21 @@ Partial Public Class formReadings
 	End Sub
 
 	Private Sub ChangeDate(ByVal NewDate As Date)
-		Dim findDate As System.DateTime
-
 		If FirstLoad Then
 			Exit Sub
 		End If
 
-		findDate = NewDate
-		If findDate < dateMin Then
+		If NewDate < dateMin Then
 			VB.MsgBox("Minimum date allowed is " & dateMin.ToLongDateString & vbCrLf & "Cannot change date to " & NewDate.ToLongDateString)
 			Exit Sub
 		End If
 
-		If findDate > dateMax Then
+		If NewDate > dateMax Then
 			VB.MsgBox("Maximum date allowed is " & dateMax.ToLongDateString & vbCrLf & "Cannot change date to " & NewDate.ToLongDateString)
 			Exit Sub
 		End If
 
-		If findDate = dateSelected Then 'no change
+		If NewDate = dateSelected Then 'no change
 			Exit Sub
 		End If
 

@@ -54,8 +54,7 @@ Partial Public Class formReadings
             cmd = New Data.OleDb.OleDbCommandBuilder(da)
 
             dbase.Open()
-            Dim sqlcmd As New Data.OleDb.OleDbCommand
-            sqlcmd = dbase.CreateCommand
+            Dim sqlcmd As Data.OleDb.OleDbCommand = dbase.CreateCommand
             sqlcmd.CommandText = "SELECT * FROM StartUp"
             da.SelectCommand = sqlcmd
 
@@ -512,8 +511,7 @@ Partial Public Class formReadings
             'save if user clicks ok
             If myFileDialog.ShowDialog() = DialogResult.OK Then
                 'create a rich text box
-                Dim rtb As New RichTextBox
-                rtb = LabelToRichText() 'Label to rich text box
+                Dim rtb As RichTextBox = LabelToRichText() 'Label to rich text box
                 If rtb Is Nothing Then Exit Try
                 rtb.AutoSize = True
                 rtb.AppendText("")
@@ -541,8 +539,7 @@ Partial Public Class formReadings
 
     Private Sub MenuItemSelectAllCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSelectAllCopy.Click
 
-        Dim rtb As New RichTextBox
-        rtb = LabelToRichText() 'Label to rich text box
+        Dim rtb As RichTextBox = LabelToRichText() 'Label to rich text box
         ' Nothing comes back when the text could not be built; the message has been shown.
         If rtb Is Nothing Then Exit Sub
         ' Mono's SelectAll selects nothing when the text ends in a line break, as this one does.

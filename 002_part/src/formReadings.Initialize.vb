@@ -463,7 +463,6 @@ Partial Public Class formReadings
             drSelectSettingsInfo.Close()
 
             'check data values
-            cmdSelect = New OleDbCommand()
             cmdSelect = dbConnection.CreateCommand
             cmdSelect.CommandText = "SELECT * FROM StartUp"
             oleDbAdapater.SelectCommand = cmdSelect
@@ -601,8 +600,7 @@ Partial Public Class formReadings
 
     Private Sub FormatFormToDefaultViews()
 
-        Dim strViewOption As String = Default_FormStyle
-        Select Case strViewOption
+        Select Case Default_FormStyle
 
             ' "simple" sets every flag True and hands over to ChangeViewForm. The window size and
             ' bar defaults apply only to "standard", and any other style value leaves the form as
@@ -617,8 +615,7 @@ Partial Public Class formReadings
             Case "standard"
                 viewStandardForm = True
 
-                Dim strWindowSz As String = Default_WindowSize
-                Select Case strWindowSz
+                Select Case Default_WindowSize
 
                     Case "normal"
                         WindowCenter()
@@ -693,7 +690,7 @@ Partial Public Class formReadings
     Private Sub CreateIconMenuStructure()
         'reading Icon
         ReadingIcon.Icon = New Icon(strReadingIconPathFilename)
-        ReadingIcon.Text() = strProductName
+        ReadingIcon.Text = strProductName
         ReadingIcon.ContextMenu = cmReadingIcon
         ' The icon stays hidden until formReadings_Load makes it visible.
         ReadingIcon.Visible = False
@@ -873,7 +870,7 @@ Partial Public Class formReadings
                     "Click on 'Yes' to confirm Exit, or" + vbCrLf + _
                     "Click on 'No' to hide Daily Reading to taskbar icon, and restore at " + ActivateTime.ToShortTimeString + "." + _
                     vbCrLf
-                    Dim ResponseYNC As Single = MsgBox(strMsg, MsgBoxStyle.YesNoCancel, "Exit Daily Readings")
+                    Dim ResponseYNC As MsgBoxResult = MsgBox(strMsg, MsgBoxStyle.YesNoCancel, "Exit Daily Readings")
 
                     ' Yes is the only answer that lets the close go ahead. Cancel leaves the form
                     ' as it is and No hides it. Both clear ExitClicked, so the next close box

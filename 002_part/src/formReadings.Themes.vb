@@ -204,8 +204,7 @@ Partial Public Class formReadings
             If nThemeNumber = 2 Then 'get random theme
 
                 '   get upperbound
-                Dim commandALL As New OleDbCommand
-                commandALL = dbConnUS.CreateCommand
+                Dim commandALL As OleDbCommand = dbConnUS.CreateCommand
                 commandALL.CommandText = "SELECT * FROM Theme"
                 odbadUS.SelectCommand = commandALL
                 odbadUS.Fill(dsUS, "dtThemeAll")
@@ -226,8 +225,7 @@ Partial Public Class formReadings
             End If
 
             '   get the data
-            Dim command As New OleDbCommand
-            command = dbConnUS.CreateCommand
+            Dim command As OleDbCommand = dbConnUS.CreateCommand
             command.CommandText = "SELECT * FROM Theme WHERE nTheme=" & nThemeNumber.ToString
             odbadUS.SelectCommand = command
             odbadUS.Fill(dsUS, "dtSettingsTable")
@@ -357,8 +355,7 @@ Partial Public Class formReadings
 
         Try 'mdb
             dbConnUS.Open()
-            Dim commandAll As New OleDbCommand
-            commandAll = dbConnUS.CreateCommand
+            Dim commandAll As OleDbCommand = dbConnUS.CreateCommand
             commandAll.CommandText = "SELECT * FROM Theme"
             odbadUS.SelectCommand = commandAll
             odbadUS.Fill(dsUS, "dtSettingsTable")
@@ -435,8 +432,7 @@ Partial Public Class formReadings
 
         Try
             dbConnUS.Open()
-            Dim commandAll As New OleDbCommand
-            commandAll = dbConnUS.CreateCommand
+            Dim commandAll As OleDbCommand = dbConnUS.CreateCommand
             commandAll.CommandText = "SELECT * FROM Theme"
             odbadUS.SelectCommand = commandAll
             odbadUS.Fill(dsUS, "dtSettingsTable")

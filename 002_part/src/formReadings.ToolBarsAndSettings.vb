@@ -162,13 +162,11 @@ Partial Public Class formReadings
 
             connection.Open()
             With myOleDbDataAdapter
-                Dim cmdInitial As OleDbCommand = New OleDbCommand
-                cmdInitial = connection.CreateCommand()
+                Dim cmdInitial As OleDbCommand = connection.CreateCommand()
                 cmdInitial.CommandText = "SELECT * FROM ThemeInitial"
                 .SelectCommand = cmdInitial
                 .Fill(myDataSet, "dtThemeInitial")
-                Dim cmdLatest As OleDbCommand = New OleDbCommand
-                cmdLatest = connection.CreateCommand()
+                Dim cmdLatest As OleDbCommand = connection.CreateCommand()
                 ' The Theme query must be the last SelectCommand assigned. The command builder
                 ' writes the UPDATE for Update below from the adapter's current SelectCommand. It
                 ' also needs a primary key or unique column in Theme to do so.
@@ -323,7 +321,6 @@ Partial Public Class formReadings
             Dim myOleDbCommandBuilder As OleDbCommandBuilder = New OleDbCommandBuilder(myOleDbDataAdapter)
 
             connection.Open()
-            myOleDbCommand = New OleDbCommand
             myOleDbCommand = connection.CreateCommand()
             myOleDbCommand.CommandText = "SELECT * FROM InstallPath"
             myOleDbDataAdapter.SelectCommand = myOleDbCommand

@@ -354,12 +354,6 @@ Partial Public Class formReadings
             connect.Close()
             connect.Dispose()
 
-            If ValidateSettingsFile Then
-                Exit Function
-            Else
-                Exit Function
-            End If
-
         Catch ex As Exception
             ' Error Encounter.
             MsgBox(ex.Source & vbNewLine & ex.Message, _
@@ -486,12 +480,6 @@ Partial Public Class formReadings
             connect.Close()
             connect.Dispose()
 
-            If ValidateBible Then
-                Exit Function
-            Else
-                Exit Function
-            End If
-
         Catch ex As Exception
             ' Error Encounter.
             MsgBox(ex.Source & vbNewLine & ex.Message, _
@@ -549,7 +537,6 @@ Partial Public Class formReadings
 
         Try
 
-            Dim intPctCompleted As Integer
             Dim lngFileLength As Long
             Dim lngFileASCIIValue As Long
             Dim intSinglePsngIncrement As Integer

@@ -17,7 +17,6 @@ Partial Public Class formReadings
         ' Note: nMaxBooks (defined in Main) should be 100 or larger to accomodate 66 book or more.  It can exceed 100 if needed.
         ' but here the input string array contains books, chapters, verses in this format : book, ch:v,v,vv,v;v,v-v, ch:v,v ; v.v-v,v; connected by commas, semicolon, colon, hyphen or period
         Dim strBook As String
-        Dim bIsBookFound As Boolean
 
         Dim nLenVl As Integer
         Dim nBooks As Integer
@@ -57,7 +56,6 @@ Partial Public Class formReadings
         Dim nEndVerse As Integer
         Dim bAsterisk As Boolean
         Dim bDash As Boolean
-        Dim nMaxVrsInCount As Integer ' maximum verse count for any chapters
 
         VL = Trim(VL)
         nLenVl = Len(VL)
@@ -70,7 +68,6 @@ Partial Public Class formReadings
         bAsterisk = False
         bDash = False
         nVerseMax = 0
-        nMaxVrsInCount = 0
         ' One pass records the position of every comma, period, semicolon, colon and hyphen. It
         ' also stores in nVerseMax the position of the first colon, which ends the
         ' book-and-chapter head.
@@ -85,7 +82,6 @@ Partial Public Class formReadings
             End If
         Next
         nMaxDelimiters = nDelimiterCount
-        bIsBookFound = False
         nVerses = 0
         nSpace = 0
         nBooks = 0
@@ -110,10 +106,8 @@ Partial Public Class formReadings
         ' With no usable space, the book is everything before the first colon.
         If nSpace = 0 Then
             strBook = Trim(Mid(VL, 1, nVerseMax - 1))
-            bIsBookFound = True
         Else
             strBook = Trim(Mid(VL, 1, nSpace - 1))
-            bIsBookFound = True
         End If
         'ch = chapter; vrs = verse 'bk(book) delimiters are identified in following step'
         ' start the chapter & complete the verses
@@ -231,7 +225,6 @@ Partial Public Class formReadings
         Dim dsBible As DataSet
         Dim dtBibleData As DataTable
         Dim dvBibleData As DataView
-        Dim sql_SELECT As String
         Dim fs As formDataDisplay
         Dim i As Integer
         Dim FetchResultSet As Integer
@@ -248,7 +241,6 @@ Partial Public Class formReadings
             "Jet OLEDB:Database Password=" & strBiblePw(CInt(strBibleID))
         'Connect BibleData.mdb using Adodb
         cnnBible = New OleDbConnection(CAdoBible)
-        cmdBible = New OleDbCommand
         daBible = New OleDbDataAdapter
         dsBible = New DataSet
         ' The password is chosen by the numeric strBibleID, so strBiblePw must have an entry at

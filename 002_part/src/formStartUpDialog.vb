@@ -12,8 +12,6 @@ Public Class formStartUpDialog
     Private Sub StartUpDialogBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim bibleNo As Integer
-        Dim nBibleMax As Integer
-        Dim strRdng As String
 
         ' These texts replace the designer's, adding blank lines between paragraphs, so edit the
         ' wording here.
@@ -45,19 +43,17 @@ Public Class formStartUpDialog
         End If
 
         'Start-up BibleReference
-        nBibleMax = formReadings.nBibleMax
         ' Bibles are numbered 1 to nBibleMax. Only those whose file was found are listed, so a
         ' list position need not match the Bible number: if Bible 2 is missing, Bible 3 sits at
         ' index 1. With nBibleMax 0 the list stays empty.
-        For bibleNo = 1 To nBibleMax
+        For bibleNo = 1 To formReadings.nBibleMax
             If formReadings.Bible(bibleNo).FilenameFound Then
                 ComboBoxBibleList.Items.Add(formReadings.Bible(bibleNo).NameComplete)
             End If
         Next
-        strRdng = formReadings.Default_strReading
         ' Codes match exactly. An unknown code leaves no reading checked, and "PR" checks the
         ' Psalm button, which the designer hides and disables.
-        Select Case strRdng
+        Select Case formReadings.Default_strReading
             Case "FR"
                 RadioButtonFR.Checked = True
             Case "PR"

@@ -31,8 +31,6 @@ Public Class formThemeDialog
 
 
             dbConnection.Open()
-            dbCommand = New OleDb.OleDbCommand
-
             dbCommand = dbConnection.CreateCommand
             dbCommand.CommandText = "SELECT * FROM Theme"
 
@@ -102,8 +100,6 @@ Public Class formThemeDialog
             Dim dataSetOleDb As New DataSet
 
             dbConnection.Open()
-
-            dbCommand = New OleDb.OleDbCommand
 
             dbCommand = dbConnection.CreateCommand
             dbCommand.CommandText = "SELECT * FROM Theme"
@@ -279,8 +275,6 @@ Public Class formThemeDialog
             dbCommandBuilder = New OleDb.OleDbCommandBuilder(dbDataAdapter)
             dbConnection.Open()
 
-            dbCommand = New OleDb.OleDbCommand
-
             dbCommand = dbConnection.CreateCommand
             dbCommand.CommandText = "SELECT * FROM Theme"
 
@@ -366,8 +360,7 @@ Public Class formThemeDialog
 
             dbConnection.Open()
 
-            Dim dbCommand As New OleDb.OleDbCommand
-            dbCommand = dbConnection.CreateCommand
+            Dim dbCommand As OleDb.OleDbCommand = dbConnection.CreateCommand
             dbCommand.CommandText = "SELECT * FROM Theme"
 
             dbDataAdapter.SelectCommand = dbCommand
@@ -486,8 +479,6 @@ Public Class formThemeDialog
             Exit Sub
 
         End Try
-
-        dbCommand = New OleDb.OleDbCommand
 
         dbCommand = dbConnection.CreateCommand
         dbCommand.CommandText = "SELECT * FROM StartUp"
