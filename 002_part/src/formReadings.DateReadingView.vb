@@ -719,13 +719,13 @@ Partial Public Class formReadings
 			' Label3 keeps the chosen style. A style outside 0 to 3 leaves tmpStyle at 0, which is
 			' regular.
 			Select Case tmpSub
-				Case 0 'regular
+				Case FontStyle.Regular
 					tmpStyle = FontStyle.Bold 'bold
-				Case 1 'bold
+				Case FontStyle.Bold
 					tmpStyle = FontStyle.Bold 'bold
-				Case 2 'italic
+				Case FontStyle.Italic
 					tmpStyle = FontStyle.Bold Or FontStyle.Italic 'bold, italic
-				Case 3 'bold & italic
+				Case FontStyle.Bold Or FontStyle.Italic
 					tmpStyle = FontStyle.Bold Or FontStyle.Italic 'bold, italic
 			End Select
 			Me.Label2.Font = New Font(tmpFamily, tmpSizeSubTitle, tmpStyle, GraphicsUnit.Point)
@@ -778,13 +778,13 @@ Partial Public Class formReadings
 		tmpSizeSubTitle = tmpSize * 1.2
 		tmpSub = CInt(tmpFont.Style)
 		Select Case tmpSub
-			Case 0 'regular
+			Case FontStyle.Regular
 				tmpStyle = FontStyle.Bold 'bold
-			Case 1 'bold
+			Case FontStyle.Bold
 				tmpStyle = FontStyle.Bold 'bold
-			Case 2 'italic
+			Case FontStyle.Italic
 				tmpStyle = FontStyle.Bold Or FontStyle.Italic 'bold, italic
-			Case 3 'bold & italic
+			Case FontStyle.Bold Or FontStyle.Italic
 				tmpStyle = FontStyle.Bold Or FontStyle.Italic 'bold, italic
 		End Select
 		Me.Label2.Font = New Font(tmpFamily, tmpSizeSubTitle, tmpStyle, GraphicsUnit.Point)

@@ -192,13 +192,13 @@ Public Class formThemeDialog
             ' Title and header labels are bold for codes 0 to 3, with codes 2 and 3 adding italic.
             ' Any other code gives Regular.
             Select Case nStyleCode
-                Case 0   ' regular 
+                Case FontStyle.Regular
                     nNewFontStyle = FontStyle.Bold
-                Case 1  ' bold
+                Case FontStyle.Bold
                     nNewFontStyle = FontStyle.Bold
-                Case 2  ' italic
+                Case FontStyle.Italic
                     nNewFontStyle = FontStyle.Bold Or FontStyle.Italic
-                Case 3  ' bolditalic
+                Case FontStyle.Bold Or FontStyle.Italic
                     nNewFontStyle = FontStyle.Bold Or FontStyle.Italic
                 Case Else
                     nNewFontStyle = FontStyle.Regular
