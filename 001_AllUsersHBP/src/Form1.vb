@@ -11,8 +11,8 @@ Public Class Form1
         Dim strLnkFilespec, strLnkPath As String
         Dim strLnkName As String
         Dim arrPaths() As String
-        Dim intColonIndex As Integer
-        Dim intSlashIndex As Integer
+        Dim intFirstSlashIndex As Integer
+        Dim intSecondSlashIndex As Integer
         Dim strDriveLetter As String
         Dim strUserPath As String
         Dim strCommonStartupLnkPath As String
@@ -25,13 +25,13 @@ Public Class Form1
             'strLnkPath = C:\Documents and Settings\USERNAME\Start Menu\Programs\Startup\
             'Get drive letter (strDriveLetter = C:)
             'Get user name (strUserPath = \Documents and Settings\USERNAME)
-            intColonIndex = strLnkPath.IndexOf("\", 1)
+            intFirstSlashIndex = strLnkPath.IndexOf("\", 1)
             ' For "C:\Documents and Settings\USERNAME\...", the backslashes sit at indexes 2 and
             ' 25, so the 1-based Mid calls give "C:" and "\Documents and Settings", which is the
             ' folder holding the profiles.
-            intSlashIndex = strLnkPath.IndexOf("\", intColonIndex + 1)
-            strDriveLetter = Mid(strLnkPath, 1, intColonIndex)
-            strUserPath = Mid(strLnkPath, intColonIndex + 1, intSlashIndex - intColonIndex)
+            intSecondSlashIndex = strLnkPath.IndexOf("\", intFirstSlashIndex + 1)
+            strDriveLetter = Mid(strLnkPath, 1, intFirstSlashIndex)
+            strUserPath = Mid(strLnkPath, intFirstSlashIndex + 1, intSecondSlashIndex - intFirstSlashIndex)
 
             'Build path of Common Startup Folder
             'where we want to delete the Holy Bible Project shortcut:

@@ -90,7 +90,7 @@ Partial Public Class formReadings
         ' Like lBibleAppSave, these are sized nBibleMax + 1 so they can be indexed 1 to nBibleMax
         ' in step with Bible. Index 0 is never read here.
         Dim strBibleVerSave(nBibleMax) As String
-        Dim bErrorFileBible(nBibleMax) As Boolean
+        Dim bBibleFileValid(nBibleMax) As Boolean
         Dim bErrorBibleFileDeleted(nBibleMax) As Boolean
 
         Dim bSettingsValid As Boolean
@@ -525,13 +525,12 @@ Partial Public Class formReadings
                 nBXCur = nBXCur + 1
                 l1Cur = lOffSet + nBXCur
 
-                ' For this array True means the file passed: the report prints OK for True, and
-                ' the delete prompt runs for False. The checksum comparison below runs only when
-                ' ValidateBible returned True.
-                bErrorFileBible(nX) = ValidateBible(nX)
+                ' The report prints OK for a valid file, and the delete prompt runs for the others.
+                ' The checksum comparison below runs only when ValidateBible returned True.
+                bBibleFileValid(nX) = ValidateBible(nX)
 
-                If bErrorFileBible(nX) Then
-                    bErrorFileBible(nX) = _
+                If bBibleFileValid(nX) Then
+                    bBibleFileValid(nX) = _
                         (ValidateASCIIValueCount(l1Cur, _
                                                  lBX, _
                                                  Bible(nX).NameComplete & ", " & _
@@ -542,7 +541,7 @@ Partial Public Class formReadings
                                                  lBibleAppSave(nX)) = True)
                 End If
 
-                If Not bErrorFileBible(nX) Then
+                If Not bBibleFileValid(nX) Then
 
                     Dim strReply As String
 
@@ -806,7 +805,7 @@ Partial Public Class formReadings
         For nX As Integer = 1 To nBibleMax
 
             If Bible(nX).FilenameFound Then
-                If bErrorFileBible(nX) Then
+                If bBibleFileValid(nX) Then
                     objOtherForm.RichTextBox1.SelectionColor = Color.Black
                     objOtherForm.RichTextBox1.SelectionFont = _
                         New System.Drawing.Font("Verdana", _

@@ -689,7 +689,7 @@ Partial Public Class formReadings
 		Dim tmpFamily As String
 		Dim tmpSize As Single
 		Dim tmpSizeSubTitle As Single
-		Dim tmpSub As Single
+		Dim tmpFontStyle As Single
 		Dim tmpStyle As Single
 
 		frmFontDialog = New FontDialog()
@@ -714,11 +714,11 @@ Partial Public Class formReadings
 
 			' Titles use 1.2 times the body size, so a 12 pt body gives 14.4 pt titles.
 			tmpSizeSubTitle = tmpSize * 1.2
-			tmpSub = CInt(frmFontDialog.Font.Style)
+			tmpFontStyle = CInt(frmFontDialog.Font.Style)
 			' Label2 and Label4 are always bold, keeping italic if the chosen font has it, while
 			' Label3 keeps the chosen style. A style outside 0 to 3 leaves tmpStyle at 0, which is
 			' regular.
-			Select Case tmpSub
+			Select Case tmpFontStyle
 				Case FontStyle.Regular
 					tmpStyle = FontStyle.Bold 'bold
 				Case FontStyle.Bold
@@ -729,7 +729,7 @@ Partial Public Class formReadings
 					tmpStyle = FontStyle.Bold Or FontStyle.Italic 'bold, italic
 			End Select
 			Me.Label2.Font = New Font(tmpFamily, tmpSizeSubTitle, tmpStyle, GraphicsUnit.Point)
-			Me.Label3.Font = New Font(tmpFamily, tmpSizeSubTitle, tmpSub, GraphicsUnit.Point)
+			Me.Label3.Font = New Font(tmpFamily, tmpSizeSubTitle, tmpFontStyle, GraphicsUnit.Point)
 			Me.Label4.Font = New Font(tmpFamily, tmpSize, tmpStyle, GraphicsUnit.Point)
 			Me.Label5.Font = frmFontDialog.Font
 			Me.Label6.Font = frmFontDialog.Font
@@ -750,7 +750,7 @@ Partial Public Class formReadings
 		Dim tmpSize As Single
 		Dim tmpSizeSubTitle As Single
 		Dim tmpFamily As String
-		Dim tmpSub As Single
+		Dim tmpFontStyle As Single
 		Dim tmpStyle As Single
 
 		tmpFamily = tmpFont.Name.ToString
@@ -776,8 +776,8 @@ Partial Public Class formReadings
 
 		' Same title and style rules as the font dialog, so Largest at 18 pt gives 21.6 pt titles.
 		tmpSizeSubTitle = tmpSize * 1.2
-		tmpSub = CInt(tmpFont.Style)
-		Select Case tmpSub
+		tmpFontStyle = CInt(tmpFont.Style)
+		Select Case tmpFontStyle
 			Case FontStyle.Regular
 				tmpStyle = FontStyle.Bold 'bold
 			Case FontStyle.Bold
@@ -788,11 +788,11 @@ Partial Public Class formReadings
 				tmpStyle = FontStyle.Bold Or FontStyle.Italic 'bold, italic
 		End Select
 		Me.Label2.Font = New Font(tmpFamily, tmpSizeSubTitle, tmpStyle, GraphicsUnit.Point)
-		Me.Label3.Font = New Font(tmpFamily, tmpSizeSubTitle, tmpSub, GraphicsUnit.Point)
+		Me.Label3.Font = New Font(tmpFamily, tmpSizeSubTitle, tmpFontStyle, GraphicsUnit.Point)
 		Me.Label4.Font = New Font(tmpFamily, tmpSize, tmpStyle, GraphicsUnit.Point)
-		Me.Label5.Font = New Font(tmpFamily, tmpSize, tmpSub, GraphicsUnit.Point)
-		Me.Label6.Font = New Font(tmpFamily, tmpSize, tmpSub, GraphicsUnit.Point)
-		Me.Label8.Font = New Font(tmpFamily, tmpSize, tmpSub, GraphicsUnit.Point)
+		Me.Label5.Font = New Font(tmpFamily, tmpSize, tmpFontStyle, GraphicsUnit.Point)
+		Me.Label6.Font = New Font(tmpFamily, tmpSize, tmpFontStyle, GraphicsUnit.Point)
+		Me.Label8.Font = New Font(tmpFamily, tmpSize, tmpFontStyle, GraphicsUnit.Point)
 
 		Call SetNarrationBoxSize()
 

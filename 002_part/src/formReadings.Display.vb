@@ -397,7 +397,7 @@ Partial Public Class formReadings
 
         Dim w As Int32 = 0
         Dim n As Int32
-        Dim e_thisChar As Char
+        Dim thisChar As Char
         Dim newLabel As New Label
         Dim approxTextWidth As Double
 
@@ -414,9 +414,9 @@ Partial Public Class formReadings
         End If
         For n = 1 To newLabel.Text.Length
 
-            e_thisChar = GetChar(newLabel.Text, n)
+            thisChar = GetChar(newLabel.Text, n)
             ' CR and LF each add one, so a CR LF pair counts as two extra lines.
-            If e_thisChar = vbLf Or e_thisChar = vbCr Or e_thisChar = vbCrLf Then
+            If thisChar = vbLf Or thisChar = vbCr Or thisChar = vbCrLf Then
 
                 w += 1
 

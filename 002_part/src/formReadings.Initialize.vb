@@ -424,10 +424,10 @@ Partial Public Class formReadings
         Dim dbConnection As OleDbConnection = Nothing
         Try
             Dim strPath As String = strSettingsUserPathFilename
-            Dim oleDbAdapater As OleDbDataAdapter = New OleDbDataAdapter
+            Dim oleDbAdapter As OleDbDataAdapter = New OleDbDataAdapter
             Dim dSetReadEnt As DataSet = New DataSet
             Dim strConnectionString As String
-            Dim cbSelect As OleDbCommandBuilder = New OleDbCommandBuilder(oleDbAdapater)
+            Dim cbSelect As OleDbCommandBuilder = New OleDbCommandBuilder(oleDbAdapter)
             Dim cmdSelect As OleDbCommand
 
             ' The file is opened read-only here; the settings are written back by
@@ -465,8 +465,8 @@ Partial Public Class formReadings
             'check data values
             cmdSelect = dbConnection.CreateCommand
             cmdSelect.CommandText = "SELECT * FROM StartUp"
-            oleDbAdapater.SelectCommand = cmdSelect
-            oleDbAdapater.Fill(dSetReadEnt, "dtStartUp")
+            oleDbAdapter.SelectCommand = cmdSelect
+            oleDbAdapter.Fill(dSetReadEnt, "dtStartUp")
             ' The connection can be closed here because Fill has already loaded the StartUp rows
             ' into the DataSet.
             dbConnection.Close()
@@ -527,7 +527,7 @@ Partial Public Class formReadings
             End If
 
             dbConnection.Dispose()
-            oleDbAdapater.Dispose()
+            oleDbAdapter.Dispose()
             dSetReadEnt.Dispose()
         Catch ex As Exception
             If Not (dbConnection Is Nothing) Then dbConnection.Dispose()

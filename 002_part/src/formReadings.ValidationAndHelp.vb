@@ -539,32 +539,30 @@ Partial Public Class formReadings
 
             Dim lngFileLength As Long
             Dim lngFileASCIIValue As Long
-            Dim intSinglePsngIncrement As Integer
+            Dim intCharacterCount As Integer
             Dim strLine As String
             Dim frmBar As formProgressBar2
-            ' This local hides the shared field of the same name, so the shared path is never
-            ' changed here.
-            Dim strSettingsUserPathFilename As String
+            Dim strCopyPathFilename As String
 
             ' Construct saved file's path and filename.
-            strSettingsUserPathFilename = strSettingsUserPath & strFilename
+            strCopyPathFilename = strSettingsUserPath & strFilename
 
             ' Copy present file to user's location.
             If File.Exists(strPathFilename) Then
                 ' File.Copy without overwrite throws if the target exists, so an old copy is
                 ' deleted first. Its attributes are cleared first because a read-only file cannot
                 ' be deleted.
-                If File.Exists(strSettingsUserPathFilename) Then
-                    File.SetAttributes(strSettingsUserPathFilename, FileAttributes.Normal)
-                    File.Delete(strSettingsUserPathFilename)
+                If File.Exists(strCopyPathFilename) Then
+                    File.SetAttributes(strCopyPathFilename, FileAttributes.Normal)
+                    File.Delete(strCopyPathFilename)
                 Else
                     ' File doesn't exist so make sure directory does.
                     If Not Directory.Exists(strSettingsUserPath) Then
                         Directory.CreateDirectory(strSettingsUserPath)
                     End If
                 End If
-                File.Copy(strPathFilename, strSettingsUserPathFilename)
-                File.SetAttributes(strSettingsUserPathFilename, FileAttributes.Normal)
+                File.Copy(strPathFilename, strCopyPathFilename)
+                File.SetAttributes(strCopyPathFilename, FileAttributes.Normal)
             Else
                 ' A missing source file is not valid, whatever copy an earlier run left behind.
                 ValidateASCIIValueCount = False
@@ -587,13 +585,13 @@ Partial Public Class formReadings
             frmBar.Refresh()
             Me.Refresh()
 
-            lngFileLength = FileLen(strSettingsUserPathFilename)
+            lngFileLength = FileLen(strCopyPathFilename)
 
             ' Uses the fixed file number 1, which must not be open anywhere else during this call.
-            FileOpen(1, strSettingsUserPathFilename, OpenMode.Binary)
+            FileOpen(1, strCopyPathFilename, OpenMode.Binary)
 
             ' Process file until counter reaches length of file.
-            Do While intSinglePsngIncrement < lngFileLength
+            Do While intCharacterCount < lngFileLength
 
                 ' Get 1 letter (single string passage) from the file.
                 FileGet(1, strLine)
@@ -605,20 +603,20 @@ Partial Public Class formReadings
 
                 ' Determine ASCII value of the letter, iterate count.
                 lngFileASCIIValue = lngFileASCIIValue + Asc(strLine)
-                intSinglePsngIncrement = intSinglePsngIncrement + 1
+                intCharacterCount = intCharacterCount + 1
 
                 ' Update label and progress bar every 1000 letters/characters.
-                If intSinglePsngIncrement Mod 1000 = 0 Then
+                If intCharacterCount Mod 1000 = 0 Then
                     frmBar.Label2.Text = strName & "  " & _
-                        Format(intSinglePsngIncrement / lngFileLength * 100, _
+                        Format(intCharacterCount / lngFileLength * 100, _
                         "##0.00") & " %"
                     frmBar.ProgressBar2.Value = Convert.ToInt32 _
-                        (intSinglePsngIncrement / lngFileLength * 100)
+                        (intCharacterCount / lngFileLength * 100)
                     frmBar.Refresh()
                 End If
 
                 ' Update main form every 100000 letters/characters.
-                If intSinglePsngIncrement Mod 100000 = 0 Then
+                If intCharacterCount Mod 100000 = 0 Then
                     Me.Refresh()
                 End If
 
@@ -628,7 +626,7 @@ Partial Public Class formReadings
 
             ' The checksum is taken from the copy only, and the copy is deleted before the result
             ' is decided.
-            File.Delete(strSettingsUserPathFilename)
+            File.Delete(strCopyPathFilename)
             frmBar.Close()
             frmBar.Dispose()
 

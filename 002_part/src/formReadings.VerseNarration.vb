@@ -218,7 +218,7 @@ Partial Public Class formReadings
         Dim RowIndex1 As Integer
         Dim RowEndIndex1 As Integer
         Dim VerseCriteria As String
-        Dim CAdoBible As String 'please cut and past it from frmDataDisplay.cls file
+        Dim strBibleConnection As String
         Dim cnnBible As OleDbConnection
         Dim cmdBible As OleDbCommand
         Dim daBible As OleDbDataAdapter
@@ -234,13 +234,13 @@ Partial Public Class formReadings
         ' End of cleaning verse list and chapter
 
         strBibleDataFile = strBibleDataPath & strBibleFilename
-        'Connection string for Adodb is defined below
-        CAdoBible = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
+        'Connection string for OleDb is defined below
+        strBibleConnection = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
             "User ID=Admin;" & _
             "Data Source=" & strBibleDataFile & ";Mode=Read;" & _
             "Jet OLEDB:Database Password=" & strBiblePw(CInt(strBibleID))
-        'Connect BibleData.mdb using Adodb
-        cnnBible = New OleDbConnection(CAdoBible)
+        'Connect BibleData.mdb using OleDb
+        cnnBible = New OleDbConnection(strBibleConnection)
         daBible = New OleDbDataAdapter
         dsBible = New DataSet
         ' The password is chosen by the numeric strBibleID, so strBiblePw must have an entry at

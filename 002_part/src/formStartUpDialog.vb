@@ -9,7 +9,7 @@ Public Class formStartUpDialog
     ''' Copies the current defaults from formReadings into the controls; this class writes nothing
     ''' back.
     ''' </summary>
-    Private Sub StartUpDialogBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formStartUpDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim bibleNo As Integer
 

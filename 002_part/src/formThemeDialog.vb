@@ -6,7 +6,7 @@ Public Class formThemeDialog
     ''' </summary>
     Dim DefaultThemeDeleted As Boolean
 
-    Private Sub ThemeDialogBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formThemeDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         BindListBox()
 
