@@ -76,14 +76,15 @@ Partial Public Class formReadings
         Me.ControlBox = False
         Me.Refresh()
 
-        Dim l1Cur As Integer = 0 ' current value on progress bar
-        ' Equals the number of fixed-file steps, l1Cur 1 through 9 below, and must change with
-        ' them.
-        Dim lOffSet As Integer = 9 ' offset value on progress bar
+        Dim nProgressCur As Integer = 0 ' current value on progress bar
+        ' Equals the number of fixed-file steps, nProgressCur 1 through 9 below, and must change
+        ' with them.
+        Dim nProgressOffset As Integer = 9 ' offset value on progress bar
         ' Progress slots 1 to 9 belong to the fixed files, and each found bible takes the next
-        ' slot. With 3 bibles installed, lBX is 12 and the bibles use slots 10, 11 and 12.
-        Dim lBX As Integer = lOffSet + nBibleInstalled ' max value on progress bar
-        Dim nBXCur As Integer = 0 ' current value on progress bar
+        ' slot. With 3 bibles installed, nProgressMax is 12 and the bibles use slots 10, 11 and
+        ' 12.
+        Dim nProgressMax As Integer = nProgressOffset + nBibleInstalled ' max value on progress bar
+        Dim nBibleCur As Integer = 0 ' bibles checked so far
 
         ' Initialize arrays
         Dim lBibleAppSave(nBibleMax) As Integer
@@ -307,7 +308,7 @@ Partial Public Class formReadings
             End
         End Try
 
-        l1Cur = 0 ' reset counter
+        nProgressCur = 0 ' reset counter
 
         ' Check key paths and files
         Dim bKeyPathsValid As Boolean
@@ -320,10 +321,10 @@ Partial Public Class formReadings
         Dim bAppFileValid As Boolean
 
         ' Each fixed file has a fixed progress slot from 1 to 9, assigned in this order.
-        l1Cur = 1
+        nProgressCur = 1
 
-        bAppFileValid = ValidateASCIIValueCount(l1Cur, _
-                                                lBX, _
+        bAppFileValid = ValidateASCIIValueCount(nProgressCur, _
+                                                nProgressMax, _
                                                 strAppFile, _
                                                 strHBPApplicationFilename, _
                                                 strHBPApplicationPathFilename, _
@@ -332,7 +333,7 @@ Partial Public Class formReadings
         If Not bAppFileValid Then bErrorFiles = True
 
         ' Check project data file - projdata.dat
-        l1Cur = 2
+        nProgressCur = 2
 
         ' Runs even when the FileData read found no rows, and its result replaces the value set
         ' there. The checksum comparison runs only if this structural check passes.
@@ -341,8 +342,8 @@ Partial Public Class formReadings
         If Not bProjDataValid Then
             bErrorFiles = True
         Else
-            bProjDataValid = ValidateASCIIValueCount(l1Cur, _
-                                                        lBX, _
+            bProjDataValid = ValidateASCIIValueCount(nProgressCur, _
+                                                        nProgressMax, _
                                                         strProjData, _
                                                         strProjDataFilename, _
                                                         strProjDataPathFilename, _
@@ -353,7 +354,7 @@ Partial Public Class formReadings
         End If
 
         ' Check settings file - settings.dat
-        l1Cur = 3
+        nProgressCur = 3
 
         ' settings.dat is checked only if the Information read succeeded, and its checksum only if
         ' the structure check passes.
@@ -363,8 +364,8 @@ Partial Public Class formReadings
             If Not bSettingsValid Then
                 bErrorFiles = True
             Else
-                bSettingsValid = ValidateASCIIValueCount(l1Cur, _
-                                                        lBX, _
+                bSettingsValid = ValidateASCIIValueCount(nProgressCur, _
+                                                        nProgressMax, _
                                                         strSettings, _
                                                         strSettingsFilename, _
                                                         strSettingsPathFilename, _
@@ -386,7 +387,7 @@ Partial Public Class formReadings
             strSettingsUserVersion = strSettingsVersion
         End If
 
-        l1Cur = 4
+        nProgressCur = 4
 
         ' Problems with settings.duo never set bErrorFiles. The file is recopied from settings.dat
         ' and reported separately.
@@ -408,12 +409,12 @@ Partial Public Class formReadings
         ' Check help file - helpproj.chm
         Dim bHelpProjValid As Boolean
 
-        l1Cur = 5
+        nProgressCur = 5
 
         ' Results for the help files and icons do not set bErrorFiles, so they never add the
         ' reinstall advice. The help results only switch menus below.
-        bHelpProjValid = ValidateASCIIValueCount(l1Cur, _
-                                                lBX, _
+        bHelpProjValid = ValidateASCIIValueCount(nProgressCur, _
+                                                nProgressMax, _
                                                 strHelpProj, _
                                                 strHelpProjFilename, _
                                                 strHelpProjPathFilename, _
@@ -422,10 +423,10 @@ Partial Public Class formReadings
         ' Check help file - helprdgs.chm
         Dim bHelpRdgsValid As Boolean
 
-        l1Cur = 6
+        nProgressCur = 6
 
-        bHelpRdgsValid = ValidateASCIIValueCount(l1Cur, _
-                                                lBX, _
+        bHelpRdgsValid = ValidateASCIIValueCount(nProgressCur, _
+                                                nProgressMax, _
                                                 strHelpRdgs, _
                                                 strHelpRdgsFilename, _
                                                 strHelpRdgsPathFilename, _
@@ -434,10 +435,10 @@ Partial Public Class formReadings
         ' Check help file - psupport.chm
         Dim bPSupportValid As Boolean
 
-        l1Cur = 7
+        nProgressCur = 7
 
-        bPSupportValid = ValidateASCIIValueCount(l1Cur, _
-                                                lBX, _
+        bPSupportValid = ValidateASCIIValueCount(nProgressCur, _
+                                                nProgressMax, _
                                                 strPSupport, _
                                                 strPSupportFilename, _
                                                 strPSupportPathFilename, _
@@ -446,10 +447,10 @@ Partial Public Class formReadings
         ' Check icon file - hbproj.ico
         Dim bProjIcon As Boolean
 
-        l1Cur = 8
+        nProgressCur = 8
 
-        bProjIcon = ValidateASCIIValueCount(l1Cur, _
-                                            lBX, _
+        bProjIcon = ValidateASCIIValueCount(nProgressCur, _
+                                            nProgressMax, _
                                             strProjIcon, _
                                             strHBPIconFilename, _
                                             strHBPIconPathFilename, _
@@ -458,10 +459,10 @@ Partial Public Class formReadings
         ' Check icon file - reading.ico
         Dim bRdgIcon As Boolean
 
-        l1Cur = 9
+        nProgressCur = 9
 
-        bRdgIcon = ValidateASCIIValueCount(l1Cur, _
-                                        lBX, _
+        bRdgIcon = ValidateASCIIValueCount(nProgressCur, _
+                                        nProgressMax, _
                                         strRdgIcon, _
                                         strReadingIconFilename, _
                                         strReadingIconPathFilename, _
@@ -493,9 +494,9 @@ Partial Public Class formReadings
         objOtherForm2.Width = 300
         objOtherForm2.Height = 160
         objOtherForm2.Label1.Text = "Starting bible database validation"
-        ' l1Cur is 9 here. "/" is floating-point division and CInt rounds. With 3 bibles, 9 / 12 *
-        ' 100 gives 75; with none installed, lBX is 9 and the value is 100.
-        objOtherForm2.ProgressBar1.Value = CInt(l1Cur / lBX * 100)
+        ' nProgressCur is 9 here. "/" is floating-point division and CInt rounds. With 3 bibles,
+        ' 9 / 12 * 100 gives 75; with none installed, nProgressMax is 9 and the value is 100.
+        objOtherForm2.ProgressBar1.Value = CInt(nProgressCur / nProgressMax * 100)
         objOtherForm2.Label2.Text = "Checking installed files, please wait ..."
         objOtherForm2.ProgressBar2.Value = 95
         objOtherForm2.TopMost = True
@@ -522,8 +523,8 @@ Partial Public Class formReadings
 
                 ' Counts only found bibles, so gaps in the Bible array leave no gaps in the
                 ' progress slots. Found entries at indices 2 and 5 get slots 10 and 11.
-                nBXCur = nBXCur + 1
-                l1Cur = lOffSet + nBXCur
+                nBibleCur = nBibleCur + 1
+                nProgressCur = nProgressOffset + nBibleCur
 
                 ' The report prints OK for a valid file, and the delete prompt runs for the others.
                 ' The checksum comparison below runs only when ValidateBible returned True.
@@ -531,8 +532,8 @@ Partial Public Class formReadings
 
                 If bBibleFileValid(nX) Then
                     bBibleFileValid(nX) = _
-                        (ValidateASCIIValueCount(l1Cur, _
-                                                 lBX, _
+                        (ValidateASCIIValueCount(nProgressCur, _
+                                                 nProgressMax, _
                                                  Bible(nX).NameComplete & ", " & _
                                                     Bible(nX).NameAbbrev & " " & _
                                                     Bible(nX).Version, _
