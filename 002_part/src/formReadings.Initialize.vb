@@ -9,10 +9,6 @@ Partial Public Class formReadings
     Public Const strInternetAddress As String = "https://www.scripture-reader.example/"
     Public Const strModuleName As String = "Daily Readings"
 
-#Region "Form Controls"
-
-#End Region
-
 #Region "Form Variables"
 
     Private nStdWidth As Integer
@@ -112,10 +108,6 @@ Partial Public Class formReadings
 
     ' Data path for bible files varies after installation
     ' All other path and data files are constant with installation.
-
-#End Region
-
-#Region "Initial Requirements"
 
 #End Region
 

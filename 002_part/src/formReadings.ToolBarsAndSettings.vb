@@ -6,8 +6,6 @@ Imports System.IO
 Partial Public Class formReadings
     Inherits System.Windows.Forms.Form
 
-    'HBProj Settings Variables
-
 #Region "procedures toolbars context menus"
 
     Private Sub ToolBarReadings_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBarReadings.ButtonClick

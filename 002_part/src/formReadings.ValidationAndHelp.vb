@@ -14,19 +14,6 @@ Partial Public Class formReadings
     Public Const strCopyright As String = "© 2004-2020  Jordan Q. Sample.  All rights reserved."
     Public Const strCopyrightBibleInfo As String = "For general information and copyright concerning the bibles used in the Holy Bible Project, see Bible Information in the Bible menu."
 
-    ' Declare program constants.
-
-    ' Create Public variables.
-
-
-
-#End Region
-
-
-#Region "Designer Generated Code"
-
-
-
 #End Region
 
 
