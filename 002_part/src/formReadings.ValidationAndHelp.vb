@@ -150,8 +150,6 @@ Partial Public Class formReadings
             connect.Close()
             connect.Dispose()
 
-            If ValidateProjectDataFile Then Exit Function
-
         Catch ex As Exception
             ' Error Encounter.
             connect.Dispose()
